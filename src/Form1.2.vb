@@ -300,6 +300,9 @@ Partial Public Class Form1
         premenovanietoolstrip()
         itemcheckeditemonload()
 
+        ' Mono lays a list out again on every add unless it is between BeginUpdate and EndUpdate.
+        Dim lists As ListView() = {Form2.ListView1, Form2.ListView2, Form2.ListView3, Form2.ListView4, Form2.ListView5, Form2.ListView6, Form2.ListView7, Form2.ListView8, Form2.ListView9, Form2.ListView10}
+        Array.ForEach(lists, Sub(list) list.BeginUpdate())
         ' Six steps of 50 bring the bar to 300, and the last call jumps straight to 1000.
         bari += 50
         SplashScreen3.ShowBar(CInt(bari))
@@ -344,6 +347,7 @@ Partial Public Class Form1
         bari += 50
         SplashScreen3.ShowBar(CInt(bari))
         dicnames()
+        Array.ForEach(lists, Sub(list) list.EndUpdate())
         SplashScreen3.ShowBar(1000)
 
         spojkakombočiarkalist.Clear()
@@ -659,7 +663,7 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Labels, the suggestion panel and both counters are reset before č() runs, so results from an
+    ''' Labels, the suggestion panel and both counters are reset before subAnal() runs, so results from an
     ''' earlier run do not add up.
     ''' </summary>
     Private Sub ToolStripButton1_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButton1.Click
@@ -667,7 +671,7 @@ Partial Public Class Form1
         Form3.FlowLayoutPanel1.Controls.Clear()
         čiarkaaddedsumaint = 0
         čiarkasuggestedsumaint = 0
-        č()
+        subAnal()
     End Sub
 
 End Class

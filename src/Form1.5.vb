@@ -342,7 +342,7 @@ Partial Public Class Form1
                                                 Exit For
                                             End If
                                         ElseIf containsdialog = False And slovo.StartsWith(wfn) Then
-                                            For Each text In samohlásky
+                                            For Each text As String In samohlásky
                                                 If slovo.Equals(wfn & text) Then
                                                     Dim kontrakceosobný As Boolean = False
                                                     ifflagisalsoverbflag(vr, verbonouns)
@@ -1521,7 +1521,7 @@ Partial Public Class Form1
                                 End If
 
                             Next
-                            For Each verbs In zaponyverb
+                            For Each verbs As String In zaponyverb
 
                                 If aktslovo.EndsWith(verbs) Then
                                     nextprednp = slovesodruh

@@ -33,19 +33,19 @@ Partial Public Class Form1
         vetaint = 0
 
         ' početviet counts every character of the text that appears in koniecvety; with three such
-        ' characters it is 3 and čsignel is called until vetaint reaches 3. With none found,
+        ' characters it is 3 and subAnal is called until vetaint reaches 3. With none found,
         ' nothing is checked, but ToolStripButton7 is still enabled.
         For i As Integer = 0 To koniecvety.GetUpperBound(0)
             početviet = početviet + RichTextBox1.Text.Where(Function(r) r = koniecvety(i)).Select(Function(x) x).Count
         Next
 
         If početviet = 1 Then
-            čsignel()
+            subAnal()
         ElseIf početviet > 1 Then
-            ' Nothing in this loop but čsignel can move vetaint, so the loop ends only once that
+            ' Nothing in this loop but subAnal can move vetaint, so the loop ends only once that
             ' call raises vetaint to početviet.
             While vetaint < početviet
-                čsignel()
+                subAnal()
             End While
         End If
         početviet = 0

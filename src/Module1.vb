@@ -1365,7 +1365,7 @@ Module Module1
                 Dim compzamenoboo2 As Boolean = druhonefordware = podstmenadruh
                 Dim compprekrocovacboo3 As Boolean = predpony.Contains(wordonefordward)
 
-                For Each str In restlistWithoutDefect
+                For Each str As String In restlistWithoutDefect
                     Dim word As String = String.Empty
                     Dim flag As String = String.Empty
 
@@ -1377,9 +1377,9 @@ Module Module1
 
                     ' Each count is how many of this entry's flag characters belong to one class.
                     ' A single non-zero count decides the class alone.
-                    Dim podstzv As Byte = alterpodstmenaflag.Intersect(Of String)(flagArray, StringComparer.Ordinal).Count
-                    Dim pridlzv As Byte = alterprídmenaflag.Intersect(Of String)(flagArray, StringComparer.Ordinal).Count
-                    Dim verbzv As Byte = alterverbflag.Intersect(Of String)(flagArray, StringComparer.Ordinal).Count
+                    Dim podstzv As Byte = alterpodstmenaflag.Intersect(flagArray, StringComparer.Ordinal).Count
+                    Dim pridlzv As Byte = alterprídmenaflag.Intersect(flagArray, StringComparer.Ordinal).Count
+                    Dim verbzv As Byte = alterverbflag.Intersect(flagArray, StringComparer.Ordinal).Count
 
                     If podstzv > 0 And pridlzv = 0 And verbzv = 0 Then
                         druh = podstmenadruh
