@@ -143,8 +143,8 @@ Partial Public Class Form1
 
         If My.Settings.show Then
             ZobraziťSlovnéDruhyToolStripMenuItem.Text = zobraziťslov
-            ZobraziťSlovnéDruhyToolStripMenuItem.Checked = False
-        ElseIf My.Settings.show Then
+            ZobraziťSlovnéDruhyToolStripMenuItem.Checked = True
+        Else
             ZobraziťSlovnéDruhyToolStripMenuItem.Text = skryťslov
             ZobraziťSlovnéDruhyToolStripMenuItem.Checked = False
         End If
@@ -334,13 +334,13 @@ Partial Public Class Form1
         ' Czech open with the low „ mark.
         If l = 3 Then
             adjectivesload()
-            uvdole = ChrW(147)
-            uvhore2 = ChrW(148)
+            uvdole = Chr(147)
+            uvhore2 = Chr(148)
             uvhore1 = """"
         Else
             uvdole = "„"
             uvhore1 = """"
-            uvhore2 = ChrW(147)
+            uvhore2 = Chr(147)
         End If
 
         podstpríd()

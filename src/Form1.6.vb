@@ -74,11 +74,14 @@ Partial Public Class Form1
         Dim t11 As Integer = 0
         ' Only non-comma characters get an entry in t10, keyed 0, 1, 2… in the order they are
         ' kept. So the keys match positions in t12, and t10(t13) below always exists.
+        ' t14 is the character's place in the box, commas included.
+        Dim t14 As Integer = -1
         For Each t2 As String In RichTextBox1.Text
+            t14 = t14 + 1
             If t2 <> "," Then
                 ' Each Select raises SelectionChanged, which runs zisteniefontu and updates the
                 ' font combos while this loop runs.
-                RichTextBox1.Select(t11, 1)
+                RichTextBox1.Select(t14, 1)
                 Dim myFont As Font = RichTextBox1.SelectionFont
                 t10.Add(t11, myFont)
                 t11 = t11 + 1
@@ -87,13 +90,13 @@ Partial Public Class Form1
 
             End If
         Next
-        ' The box is emptied and refilled one character at a time, so each character can get back
-        ' the font recorded for it in t10.
+        ' The box is emptied and refilled, then each character gets back the font recorded for it
+        ' in t10. (Mono drops the fonts of characters set between single appends.)
         RichTextBox1.ResetText()
+        RichTextBox1.Text = t12
         Dim t13 As Integer = 0
         For Each c As String In t12
             mySB.Append(t13)
-            RichTextBox1.AppendText(c)
             RichTextBox1.Select(t13, 1)
             Dim myFont2 As Font = t10(t13)
             RichTextBox1.SelectionFont = myFont2

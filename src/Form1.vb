@@ -61,7 +61,7 @@ Partial Public Class Form1
     Dim abet As Integer = 0
 
     Dim koniecvety() As String = {".", "?", "!", vbCr, vbNewLine, vbLf}
-    Dim oddelovace() As String = {",", "„", """", ChrW(147), "/", "\", ":", ")", "("}
+    Dim oddelovace() As String = {",", "„", """", Chr(147), "/", "\", ":", ")", "("}
 
     Dim čiarkaaddedsumaint As Integer = 0
     Dim čiarkasuggestedsumaint As Integer = 0

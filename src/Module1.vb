@@ -57,7 +57,8 @@ Module Module1
                     rank.Add(leftmedzier + newvetastr.Length + Indexčiarkymedzier)
                     Return
                 End If
-            ElseIf word.StartsWith(uvcez) AndAlso opravamedzierpza_boo = True Then
+            End If
+            If word.StartsWith(uvcez) AndAlso opravamedzierpza_boo = True Then
                 ' For a word that is only the mark, the index after it is past the end. The
                 ' exception is swallowed and nothing changes.
                 Try
@@ -185,6 +186,8 @@ Module Module1
                                 If newvetastr(j + 1) = Space(1) Then
                                     skippingnext = True
                                 End If
+                            Else
+                                sb.Append(J2)
                             End If
                         Else
                             sb.Append(J2)
@@ -202,6 +205,8 @@ Module Module1
                                     sb.Append(J2)
                                     countij = True
                                     countArray.Add(j - 1, j)
+                                Else
+                                    sb.Append(J2)
                                 End If
                             Else
                                 sb.Append(J2)

@@ -5,14 +5,13 @@
 Public Class ProgramFixture
     Implements IDisposable
 
-    Private ReadOnly invoker As Control
+    Private Shared invoker As Control
 
     Public Sub New()
         Dim ready As New Threading.ManualResetEvent(False)
         Dim ui As New Threading.Thread(Sub()
-                                           Dim control As New Control
-                                           control.CreateControl()
-                                           invokerHolder = control
+                                           invoker = New Control
+                                           invoker.CreateControl()
                                            ready.Set()
                                            Application.Run()
                                        End Sub)
@@ -20,11 +19,10 @@ Public Class ProgramFixture
         ui.IsBackground = True
         ui.Start()
         ready.WaitOne()
-        invoker = invokerHolder
         Run(Sub()
                 ' The program reads its data below its own folder; here that is the tests' folder.
                 path = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c)
-                ' What the first start would ask, and the rules and language a check begins with.
+                ' What the first start would ask, and the settings a check begins with.
                 App.Settings.qusestionfirsttime = False
                 App.Settings.questionlong = False
                 App.Settings.msgboxshow = False
@@ -36,10 +34,8 @@ Public Class ProgramFixture
         WaitFor(Function() App.Forms.m_SplashScreen3 Is Nothing OrElse App.Forms.m_SplashScreen3.IsDisposed)
     End Sub
 
-    Private Shared invokerHolder As Control
-
     ''' <summary>
-    ''' Runs the steps on the program's thread and hands back their exception, if any.
+    ''' Runs the steps on the program's thread; their exception comes back to the test.
     ''' </summary>
     Public Sub Run(ByVal steps As Action)
         invoker.Invoke(steps)
@@ -60,11 +56,37 @@ Public Class ProgramFixture
         End While
     End Sub
 
-    Public ReadOnly Property Form1 As Form1
-        Get
-            Return [Get](Function() App.Forms.Form1)
-        End Get
-    End Property
+    ''' <summary>
+    ''' Starts a new text with the toolbar's New, puts the text into the upper box, checks it with
+    ''' the toolbar's whole-text button and returns the lower box.
+    ''' </summary>
+    Public Function Check(ByVal text As String) As String
+        Return [Get](Function()
+                         Dim f = App.Forms.Form1
+                         f.NewToolStripButton.PerformClick()
+                         f.RichTextBox1.Text = text
+                         f.ToolStripButton3.PerformClick()
+                         Return f.RichTextBox2.Text
+                     End Function)
+    End Function
+
+    ''' <summary>
+    ''' Sets the eleven spacing and quote rules through their menu items: the numbered ones off,
+    ''' the others on.
+    ''' </summary>
+    Public Sub SetRules(ByVal ParamArray off As Integer())
+        Run(Sub()
+                Dim items = RuleItems()
+                For number = 1 To items.Length
+                    If items(number - 1).Checked = off.Contains(number) Then items(number - 1).PerformClick()
+                Next
+            End Sub)
+    End Sub
+
+    Public Shared Function RuleItems() As ToolStripMenuItem()
+        Dim f = App.Forms.Form1
+        Return {f.WordWordToolStripMenuItem1, f.WordWordToolStripMenuItem2, f.WordwordToolStripMenuItem3, f.WordWordToolStripMenuItem4, f.WordWordToolStripMenuItem5, f.WordWordToolStripMenuItem6, f.WordWordToolStripMenuItem7, f.WordWordToolStripMenuItem8, f.WordWordToolStripMenuItem9, f.Addmissingquotemarks10, f.AddMissingCommaBeforeTheQuotes11}
+    End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
     End Sub
