@@ -307,6 +307,7 @@ Partial Public Class Form1
         bari += 50
         SplashScreen3.ShowBar(CInt(bari))
         go = True
+        gocust = True
         databasaverbs()
         filesdic()
         databasacitoslovcia()
@@ -372,8 +373,9 @@ Partial Public Class Form1
                 My.Computer.FileSystem.WriteAllText(fileadresa, String.Empty, True)
             End If
 
-            ' Whenever RichTextBox1 lacks focus, RichTextBox2 is the one saved.
-            If RichTextBox1.Focused = True Then
+            ' Unless RichTextBox1 had focus last, RichTextBox2 is the one saved. (On Mono the save
+            ' dialog leaves neither box focused.)
+            If richfocusint = 1 Then
                 ' Append is False, so the previous content of the file is replaced entirely.
                 My.Computer.FileSystem.WriteAllText(fileadresa, RichTextBox1.Text, False)
             Else
@@ -392,7 +394,7 @@ Partial Public Class Form1
 
         If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
             Dim fileadresa As String = SaveFileDialog1.FileName
-            If RichTextBox1.Focused = True Then
+            If richfocusint = 1 Then
                 RichTextBox1.SaveFile(fileadresa)
             Else
                 RichTextBox2.SaveFile(fileadresa)
@@ -440,6 +442,7 @@ Partial Public Class Form1
 
                         RichTextBox1.Text = System.IO.File.ReadAllText(fileName)
                     End If
+                    My.Settings.lastsaved = fileName
 
 
                 End If

@@ -6,7 +6,8 @@ Partial Public Class Form1
         Dim lvd As ListView = Form2.ListView1
         lvd.Columns.Clear()
         l = My.Settings.lang
-        verbs = My.Computer.FileSystem.ReadAllText(path & con, System.Text.Encoding.Default).Split(ChrW(13))
+        ' Dropping the LF of CR LF lines keeps it off the first field of every line.
+        verbs = My.Computer.FileSystem.ReadAllText(path & con, System.Text.Encoding.Default).Replace(vbLf, "").Split(ChrW(13))
         Dim tda As Single
         Dim uc As Integer = verbs.GetUpperBound(0)
         tda = 0.3
@@ -81,7 +82,7 @@ Partial Public Class Form1
         End Try
 
         If My.Computer.FileSystem.FileExists(custdic) Then
-            Dim custdiclines As String() = My.Computer.FileSystem.ReadAllText(custdic).Split(ChrW(13))
+            Dim custdiclines As String() = My.Computer.FileSystem.ReadAllText(custdic).Replace(vbLf, "").Split(ChrW(13))
             Dim ucc As Integer = custdiclines.GetUpperBound(0)
             ' The custom list shares 200 of progress, e.g. 401 lines give 0.5 per line. With one
             ' line or none, the whole 200 is added at once.

@@ -623,6 +623,9 @@ Partial Public Class Form1
                     Dim indextemp As Integer = -1
                     Dim killaplhaterm As Boolean = False
                     Dim pozicia As Integer
+                    ' A sentence read from its leading space keeps it; only a missing one is asked
+                    ' about at the end.
+                    If slova(0) = String.Empty Then newvetastr = " "
 
                     ' Second pass. Words are visited in order, using the previous word's state
                     ' (predslovo, currentLV, lvclass) and a look at the next words. This pass

@@ -115,9 +115,12 @@ Partial Public Class Form1
             novaverziaskdic = True
             Form2.Show()
 
+            Dim lists As ListView() = {Form2.ListView1, Form2.ListView2, Form2.ListView3, Form2.ListView4, Form2.ListView5, Form2.ListView9, Form2.ListView10}
+            Array.ForEach(lists, Sub(list) list.BeginUpdate())
             databasaverbs()
             databasacitoslovcia()
             databasadic()
+            Array.ForEach(lists, Sub(list) list.EndUpdate())
 
         Else
 
@@ -350,7 +353,7 @@ Partial Public Class Form1
                         ' If the font name is not in the list, FindStringExact gives -1, which
                         ' clears the combo's selection.
                         ToolStripComboBox1.SelectedIndex = ToolStripComboBox1.FindStringExact(mystr2)
-                        If ToolStripComboBox2.Items.Contains(mystr) Then
+                        If ToolStripComboBox2.Items.Contains(CDbl(mystr)) Then
                             ToolStripComboBox2.SelectedIndex = ToolStripComboBox2.FindStringExact(CStr(mystr))
                         Else
                             For i = 0 To ToolStripComboBox2.Items.Count - 1
@@ -377,7 +380,7 @@ Partial Public Class Form1
 
                     If Not RichTextBox2.SelectionFont.Equals(mystr2) Then
                         ToolStripComboBox1.SelectedIndex = ToolStripComboBox1.FindStringExact(mystr2)
-                        If ToolStripComboBox2.Items.Contains(mystr) Then
+                        If ToolStripComboBox2.Items.Contains(CDbl(mystr)) Then
                             ToolStripComboBox2.SelectedIndex = ToolStripComboBox2.FindStringExact(CStr(mystr))
                         Else
                             For i = 0 To ToolStripComboBox2.Items.Count - 1
@@ -479,7 +482,7 @@ Partial Public Class Form1
                         ' inside the chosen file is kept each time, since only the existing file
                         ' is checked.
                         If Not mystr1.Contains(stl1) Then
-                            liststrb1.AppendLine(stl1)
+                            liststrb1.Append(stl1 & vbCrLf)
                         End If
                     Next
                 End If

@@ -333,7 +333,7 @@ Partial Class Form2
         Me.Button1.TabIndex = 8
         Me.Button1.Text = "Button1"
         Me.Button1.UseVisualStyleBackColor = True
-        Me.Button1.Visible = False
+        Me.Button1.Visible = True
         '
         'Button2
         '
@@ -343,7 +343,7 @@ Partial Class Form2
         Me.Button2.TabIndex = 9
         Me.Button2.Text = "nové"
         Me.Button2.UseVisualStyleBackColor = True
-        Me.Button2.Visible = False
+        Me.Button2.Visible = True
         '
         'TextBox1
         '

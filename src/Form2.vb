@@ -24,16 +24,17 @@ Public Class Form2
     End Class
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim pathfile As String = ""
+        ' The list on the shown tab is the one edited: the click on the button has taken the focus.
         Dim listviewused As ListView = ListView1
-        If ListView1.Focused Then
+        If ListView1.Visible Then
             listviewused = ListView1
             pathfile = Application.StartupPath & "/verb.txt"
         End If
-        If ListView2.Focused Then
+        If ListView2.Visible Then
             listviewused = ListView2
             pathfile = Application.StartupPath & "/citoslovcia.txt"
         End If
-        If ListView3.Focused Then
+        If ListView3.Visible Then
             listviewused = ListView3
             pathfile = Application.StartupPath & "/cit.txt"
         End If
@@ -66,21 +67,21 @@ Public Class Form2
             For x As Integer = 0 To itm.SubItems.Count - 1
                 s2 = s2 & itm.SubItems(x).Text + vbTab
             Next
-            My.Computer.FileSystem.WriteAllText(Application.StartupPath & "/verb.txt", s2 + vbNewLine, True, System.Text.Encoding.Default)
+            My.Computer.FileSystem.WriteAllText(pathfile, s2 + vbNewLine, True, System.Text.Encoding.Default)
         Next
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Dim listviewused As ListView = ListView1
-        If ListView1.Focused Then listviewused = ListView1
+        If ListView1.Visible Then listviewused = ListView1
 
-        If ListView2.Focused Then listviewused = ListView2
+        If ListView2.Visible Then listviewused = ListView2
 
-        If ListView3.Focused Then listviewused = ListView3
+        If ListView3.Visible Then listviewused = ListView3
 
-        If ListView4.Focused Then listviewused = ListView4
+        If ListView4.Visible Then listviewused = ListView4
 
-        If ListView4.Focused Then listviewused = ListView5
+        If ListView5.Visible Then listviewused = ListView5
 
         If IsNumeric(listviewused.FocusedItem.Index) Then
             focusedlwindex = listviewused.FocusedItem.Index
@@ -95,7 +96,7 @@ Public Class Form2
 
             ' The new entry's prompts are prefilled with the focused item's text in the same
             ' column. The dialog is placed at screen position (0, 5).
-            listviewused.Items(ListView1.Items.Count - 1).SubItems.Add(InputBox("nové", listviewused.Columns(i).Name, listviewused.Items(focusedlwindex).SubItems(i).Text, 0, 5))
+            listviewused.Items(listviewused.Items.Count - 1).SubItems.Add(InputBox("nové", listviewused.Columns(i).Name, listviewused.Items(focusedlwindex).SubItems(i).Text, 0, 5))
         Next
         ' New words
 

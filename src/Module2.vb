@@ -282,6 +282,8 @@ Module Module2
         con = "/DIC/SK/verb.txt"
         com1 = "/DIC/SK/sk_SK.dic"
         com = "/DIC/SK/citoslovcia.txt"
+        ' After another language, Form1.dic holds that language's words until it is read again.
+        Form1.dic = Split(My.Computer.FileSystem.ReadAllText(path & com1, System.Text.Encoding.UTF8), vbLf)
 
         Try
 

@@ -83,6 +83,33 @@ Public Class ProgramFixture
             End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Answers the next modal dialogs the program opens (message boxes, input boxes, file
+    ''' dialogs) one by one: types the text, if one is given, into the box and clicks the button.
+    ''' </summary>
+    Public Sub Answer(ByVal button As String, ParamArray texts As String())
+        Run(Sub()
+                Dim pending As New Queue(Of String)(If(texts.Length = 0, {Nothing}, texts))
+                Dim timer As New Windows.Forms.Timer With {.Interval = 200}
+                AddHandler timer.Tick, Sub()
+                                           For Each dialog In Application.OpenForms.Cast(Of Form).Where(Function(form) form.Modal).ToList
+                                               Dim clicked = AllControls(dialog).OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = button)
+                                               If clicked Is Nothing Then Continue For
+                                               Dim text = pending.Dequeue
+                                               If text IsNot Nothing Then AllControls(dialog).OfType(Of TextBox).First.Text = text
+                                               If pending.Count = 0 Then timer.Stop()
+                                               clicked.PerformClick()
+                                               Exit For
+                                           Next
+                                       End Sub
+                timer.Start()
+            End Sub)
+    End Sub
+
+    Private Shared Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
+        Return parent.Controls.Cast(Of Control).SelectMany(Function(child) {child}.Concat(AllControls(child)))
+    End Function
+
     Public Shared Function RuleItems() As ToolStripMenuItem()
         Dim f = App.Forms.Form1
         Return {f.WordWordToolStripMenuItem1, f.WordWordToolStripMenuItem2, f.WordwordToolStripMenuItem3, f.WordWordToolStripMenuItem4, f.WordWordToolStripMenuItem5, f.WordWordToolStripMenuItem6, f.WordWordToolStripMenuItem7, f.WordWordToolStripMenuItem8, f.WordWordToolStripMenuItem9, f.Addmissingquotemarks10, f.AddMissingCommaBeforeTheQuotes11}
