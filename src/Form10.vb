@@ -15,6 +15,8 @@ Public Class Form10
 
     Private Sub Form10_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
         If Visible Then
+            ' Mono leaves the application's main form disabled when it is shown as a dialog.
+            If Modal Then Enabled = True
             TextBox1.Text = My.Settings.user
             TextBox2.Text = My.Settings.company
             TextBox3.Text = My.Settings.usermail
