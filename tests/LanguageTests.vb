@@ -43,7 +43,10 @@ Public Class LanguageTests
         Assert.Equal("I wanted to go, but it was raining.", program.Check("I wanted to go but it was raining."))
 
         ' English twin words: the lines of the chosen file that wordtwins.dic lacks are appended once.
-        Dim twins = IO.Path.Combine(IO.Path.GetTempPath(), "twins.txt")
+        ' A folder of its own: Mono's file dialog can hang while it makes thumbnails of other files.
+        Dim folder = IO.Path.Combine(IO.Path.GetTempPath(), "comma-twins-" & Guid.NewGuid.ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        Dim twins = IO.Path.Combine(folder, "twins.txt")
         File.WriteAllText(twins, "black" & vbTab & "white" & vbCrLf & "day" & vbTab & "night")
         For i = 1 To 2
             program.Run(Sub() App.Forms.Form1.OpenFileDialog1.FileName = twins)
