@@ -1,14 +1,16 @@
 ''' <summary>
 ''' The main form of the application. Started by My.Application, it hides itself and opens Form1,
-''' and it closes, ending the program, when Form1 closes. Shown as a dialog it takes the buyer's
-''' details and orders the full version.
+''' which takes its place as the main form, so the program ends when Form1 closes. Shown as a
+''' dialog it takes the buyer's details and orders the full version.
 ''' </summary>
 Public Class Form10
 
     Private Sub Form10_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         If Not Modal Then
             Hide()
-            AddHandler Form1.FormClosed, Sub() Close()
+            ' Form1 ends the program when it closes. Mono destroys the window of a dialog when it
+            ' closes, and as the main form this one would end the program as the buy dialog.
+            My.Application.ApplicationContext.MainForm = Form1
             Form1.Show()
         End If
     End Sub
