@@ -590,7 +590,7 @@ Partial Public Class Form1
                 .Columns.Add("podstatné mená ako prívlastky").AutoResize(ColumnHeaderAutoResizeStyle.HeaderSize)
 
                 If My.Computer.FileSystem.FileExists(dicprpodstmenápath) Then
-                    podstprídarray.AddRange(My.Computer.FileSystem.ReadAllText(dicprpodstmenápath).Split(ControlChars.Cr))
+                    podstprídarray.AddRange(My.Computer.FileSystem.ReadAllText(dicprpodstmenápath).Replace(vbLf, "").Split(ControlChars.Cr))
                 End If
 
                 ' A missing file gives 0 entries and a file without any CR gives 1, so both fall
@@ -620,9 +620,8 @@ Partial Public Class Form1
                     My.Computer.FileSystem.WriteAllText(dicwtpath, String.Empty, False)
                 End If
 
-                ' Splitting on CR alone leaves the LF of CRLF files at the start of every later
-                ' piece. The raw pieces stay in podstprídarray with that LF.
-                podstprídarray.AddRange(My.Computer.FileSystem.ReadAllText(dicwtpath).Split(ControlChars.Cr))
+                ' The LF of CRLF lines is dropped, so the lines come back as uloz wrote them.
+                podstprídarray.AddRange(My.Computer.FileSystem.ReadAllText(dicwtpath).Replace(vbLf, "").Split(ControlChars.Cr))
 
                 For Each line As String In podstprídarray
                     Dim parts As String() = line.Split(ControlChars.Tab)

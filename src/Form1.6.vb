@@ -483,6 +483,8 @@ Partial Public Class Form1
                         ' is checked.
                         If Not mystr1.Contains(stl1) Then
                             liststrb1.Append(stl1 & vbCrLf)
+                            ' uloz writes the English list over the file at the next switch or close.
+                            If l = 3 Then podstprídarray.Add(stl1)
                         End If
                     Next
                 End If

@@ -30,6 +30,10 @@ Public Class LanguageTests
         ' The switch wrote the Slovak word lists; filesdic read them back instead of classifying.
         Assert.True(program.Get(Function() Form1.go))
         Assert.Equal(before, program.Check(Slovak))
+        ' The lists that uloz wrote come back line by line: the nouns as attributes, the twin words.
+        program.Run(Sub() Assert.DoesNotContain(podstprídarray, Function(word) word.Contains(vbLf)))
+        Dim twins = File.ReadAllLines(program.Get(Function() path) & "/DIC/EN/wordtwins.dic")
+        Assert.Equal(1, twins.Count(Function(line) line = "day" & vbTab & "night"))
     End Sub
 
     Private Sub OtherLanguages()
