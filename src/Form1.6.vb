@@ -364,7 +364,7 @@ Partial Public Class Form1
 
                                 End If
                             Next
-                            ToolStripComboBox2.Items.Insert(poradie, mystr)
+                            ToolStripComboBox2.Items.Insert(poradie, CDbl(mystr))
 
                         End If
                     ElseIf RichTextBox1.SelectionFont.Equals(mystr2) Then
@@ -391,7 +391,7 @@ Partial Public Class Form1
 
                                 End If
                             Next
-                            ToolStripComboBox2.Items.Insert(poradie, mystr)
+                            ToolStripComboBox2.Items.Insert(poradie, CDbl(mystr))
 
 
                         End If

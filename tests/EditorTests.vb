@@ -111,6 +111,14 @@ Public Class EditorTests
                         f.RichTextBox1.Select(0, 5)
                         Assert.Equal(family, f.ToolStripComboBox1.Text)
                         Assert.Equal("12", f.ToolStripComboBox2.Text)
+                        ' A size the list lacks is added once, then found and shown.
+                        f.RichTextBox1.Select(6, 5)
+                        f.RichTextBox1.SelectionFont = New Drawing.Font(family, 8.25F)
+                        For Each start In {0, 6, 0, 6}
+                            f.RichTextBox1.Select(start, 5)
+                        Next
+                        Assert.Equal(1, f.ToolStripComboBox2.Items.Cast(Of Object).Count(Function(size) CDbl(size) = 8.25))
+                        Assert.Equal(8.25, CDbl(f.ToolStripComboBox2.SelectedItem))
                     End Sub)
     End Sub
 
