@@ -45,7 +45,7 @@ Partial Public Class Form1
         Dim bDate As Boolean = False
 
         If stringdate <> Nothing Then
-            If stringdate Is GetType(DateTime) Then
+            If TypeOf stringdate Is DateTime Then
                 Return True
             Else ' otherwise test it
                 If stringdate.GetType Is GetType(String) Then ' only a string is parsed as a date
@@ -295,9 +295,6 @@ Partial Public Class Form1
         Tn2.Text = jazyk
         Tn1.Text = nástroje
 
-        ' The menu captions are built from uvdole as it stands at this point. uvdole is assigned
-        ' further down.
-        premenovanietoolstrip()
         itemcheckeditemonload()
 
         ' Mono lays a list out again on every add unless it is between BeginUpdate and EndUpdate.
@@ -343,6 +340,8 @@ Partial Public Class Form1
             uvhore1 = """"
             uvhore2 = Chr(147)
         End If
+        ' The menu captions are built from the uvdole of this language.
+        premenovanietoolstrip()
 
         podstpríd()
         bari += 50
@@ -626,7 +625,7 @@ Partial Public Class Form1
                 For Each line As String In podstprídarray
                     Dim parts As String() = line.Split(ControlChars.Tab)
                     .Items.Add("")
-                    .Columns.Add("")
+                    If .Columns.Count < parts.Length Then .Columns.Add("")
                     Dim row As Integer = .Items.Count - 1
                     Dim col As Integer = 0
                     ' Each part adds a subitem before writing into index col, so every row ends

@@ -48,7 +48,6 @@ Partial Public Class Form1
                             If y = 0 Then neurcitky.Add(slovo)
                             lvd.Items(x - 1).SubItems.Add("")
                             lvd.Items(x - 1).SubItems(y).Text = slovo
-                            lvd.Items.Add("")
                             If slovo <> String.Empty And slovo <> " " And slovo <> Nothing Then
                                 slovesa.Add(slovo.ToLower)
                                 ' Fields 0 to 9 are verb forms and get derived forms for the

@@ -108,7 +108,7 @@ Partial Public Class Form1
                                                 ' loop never runs, and veta stays the infinitive
                                                 ' without its last letter.
                                                 If veta.EndsWith("ova") Then
-                                                    veta = veta.Remove(word.Length - 3) + "uje"
+                                                    veta = veta.Remove(word.Length - 4) + "uje"
                                                 End If
                                             ElseIf l = 2 Then
                                                 If veta.EndsWith("ova") Then
@@ -126,20 +126,20 @@ Partial Public Class Form1
                                         If excslovo = False Then
                                             slovesa.Add(veta)
                                             Form2.ListView1.Items.Add(veta + "/" + flag)
-                                            If custdic.Contains(veta + "/" + flag) = False Then
+                                            If Not My.Computer.FileSystem.FileExists(custdic) OrElse My.Computer.FileSystem.ReadAllText(custdic).Contains(veta + "/" + flag) = False Then
                                                 My.Computer.FileSystem.WriteAllText(custdic, veta + "/" + flag + vbNewLine, True)
                                             End If
                                         End If
                                     End If
                                 End If
-                                If (line.EndsWith("ť") And l = 1) Or (line.EndsWith("t") And l = 2) Then
+                                If (word.EndsWith("ť") And l = 1) Or (word.EndsWith("t") And l = 2) Then
                                     For Each pred As String In neurcitky
                                         ' The infinitive may be at most 2 characters longer than
                                         ' the candidate, and what is left after removing the
                                         ' candidate must be a listed prefix. Only the first such
                                         ' candidate is kept.
-                                        If line.Length - pred.Length < 3 AndAlso line.Contains(pred) And pred.Equals(line) = False Then
-                                            Dim str As String = line.Replace(pred, "")
+                                        If word.Length - pred.Length < 3 AndAlso word.Contains(pred) And pred.Equals(word) = False Then
+                                            Dim str As String = word.Replace(pred, "")
                                             If predpony.Contains(str) Then
                                                 rr.Add(str + vbTab + pred)
                                                 Exit For
@@ -179,7 +179,7 @@ Partial Public Class Form1
                             ' This file is only appended to when it already exists; it is never
                             ' created here.
                             If My.Computer.FileSystem.FileExists(path + com) Then
-                                My.Computer.FileSystem.WriteAllText(path + com, line, True)
+                                My.Computer.FileSystem.WriteAllText(path + com, line + vbCrLf, True)
                             End If
                         Else
                             Form2.ListView5.Items.Add(line)
@@ -392,6 +392,8 @@ Partial Public Class Form1
                                     Dim word As String = String.Empty
                                     removebackslash(slov, word, flag)
                                     If flag <> String.Empty Then
+                                        ' A prefix rule's candidates stay for the suffix rules after it.
+                                        Dim slovaPRE As New List(Of String)
                                         For Each key As String In koddruhov.Keys
                                             Dim vzor As String = key
                                             ' A pattern key matches in either upper or lower case
@@ -402,7 +404,6 @@ Partial Public Class Form1
                                                 ' Otherwise IndexOf returns -1 and Substring throws.
                                                 ' The affix text starts at that space.
                                                 Dim str As String = veta.Substring(veta.IndexOf(" "))
-                                                Dim slovaPRE As New List(Of String)
                                                 If veta.Contains("Prefix") Then
                                                     If str.Contains(",") Then
                                                         Dim afixes As String() = str.Split(CChar(","))

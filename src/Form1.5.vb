@@ -1324,8 +1324,8 @@ Partial Public Class Form1
                                                 ' -1. The exception leaves both strings empty, so
                                                 ' the negation test at 1130 fails.
                                                 Try
-                                                    beforestr = slova(indexofwordbefore)
-                                                    afterstr = slova(indexofwordbefore + 1)
+                                                    beforestr = slova(posindex(indexofwordbefore))
+                                                    afterstr = slova(posindex(indexofwordbefore) + 1)
                                                 Catch ex As Exception
 
                                                 End Try
@@ -1762,10 +1762,9 @@ Partial Public Class Form1
                     uvaddendclause = False
 
                 Else
-                    ' Text not analysed is appended as read, and abet moves on by its length.
+                    ' Text not analysed is appended as read; abet has already moved past it.
                     vetaint += 1
                     RichTextBox2.AppendText(checkhyphen)
-                    abet = abet + checkhyphen.Length
 
                 End If
 

@@ -154,12 +154,15 @@ Partial Public Class Form1
 
         Else
             ' Below the screen width the box is divided by the last stored factor, so the 800-wide
-            ' box above goes back to 400.
+            ' box above goes back to 400. The factors then return to 1, so a further resize keeps
+            ' that size.
             RichTextBox1.Width = (t1width * 1) / faktorw
             RichTextBox1.Height = (t1height * 1) / faktorh
 
             RichTextBox2.Width = (t1width * 1) / faktorw
             RichTextBox2.Height = (t1height * 1) / faktorh
+            faktorw = 1
+            faktorh = 1
         End If
 
 
@@ -317,14 +320,14 @@ Partial Public Class Form1
                     ' The font is applied only to a non-empty selection in the box that last had
                     ' focus.
                     If RichTextBox1.SelectionLength > 0 Then
-                        If Not RichTextBox1.SelectionFont.Equals(myfont) Then
+                        If RichTextBox1.SelectionFont Is Nothing OrElse Not RichTextBox1.SelectionFont.Equals(myfont) Then
                             RichTextBox1.SelectionFont = myfont
 
                         End If
                     End If
                 ElseIf richfocusint = 2 Then
                     If RichTextBox2.SelectionLength > 0 Then
-                        If Not RichTextBox2.SelectionFont.Equals(myfont) Then
+                        If RichTextBox2.SelectionFont Is Nothing OrElse Not RichTextBox2.SelectionFont.Equals(myfont) Then
                             RichTextBox2.SelectionFont = myfont
                         End If
                     End If
@@ -356,10 +359,11 @@ Partial Public Class Form1
                         If ToolStripComboBox2.Items.Contains(CDbl(mystr)) Then
                             ToolStripComboBox2.SelectedIndex = ToolStripComboBox2.FindStringExact(CStr(mystr))
                         Else
+                            poradie = ToolStripComboBox2.Items.Count
                             For i = 0 To ToolStripComboBox2.Items.Count - 1
-                                If CType(ToolStripComboBox2.Items(i), SByte) > mystr Then
+                                If CDbl(ToolStripComboBox2.Items(i)) > mystr Then
 
-                                    poradie = i - 1
+                                    poradie = i
                                     Exit For
 
                                 End If
@@ -383,10 +387,11 @@ Partial Public Class Form1
                         If ToolStripComboBox2.Items.Contains(CDbl(mystr)) Then
                             ToolStripComboBox2.SelectedIndex = ToolStripComboBox2.FindStringExact(CStr(mystr))
                         Else
+                            poradie = ToolStripComboBox2.Items.Count
                             For i = 0 To ToolStripComboBox2.Items.Count - 1
-                                If CType(ToolStripComboBox2.Items(i), SByte) > mystr Then
+                                If CDbl(ToolStripComboBox2.Items(i)) > mystr Then
 
-                                    poradie = i - 1
+                                    poradie = i
                                     Exit For
 
                                 End If

@@ -39,13 +39,15 @@ Public Class Form2
             pathfile = Application.StartupPath & "/cit.txt"
         End If
 
-        ' A focused item is required. FocusedItem is Nothing when no row has focus.
+        ' A focused item is required. FocusedItem is Nothing when no row has focus, and then
+        ' nothing is edited.
+        If listviewused.FocusedItem Is Nothing Then Exit Sub
         focusedlwindex = listviewused.FocusedItem.Index
         Dim columcount As Integer = listviewused.Columns.Count
         ' Truncates the file before the edit prompts, so the whole list is rewritten afterwards.
         My.Computer.FileSystem.WriteAllText(pathfile, Nothing, False, System.Text.Encoding.Default)
         For i As Integer = 0 To columcount - 1
-            If listviewused.Items(focusedlwindex).SubItems.Count < i Then listviewused.Items(focusedlwindex).SubItems.Add("")
+            If listviewused.Items(focusedlwindex).SubItems.Count <= i Then listviewused.Items(focusedlwindex).SubItems.Add("")
             ' InputBox returns an empty string on Cancel, so cancelling blanks that cell.
             listviewused.Items(focusedlwindex).SubItems(i).Text = InputBox("úprava", listviewused.Columns(i).Text, listviewused.Items(focusedlwindex).SubItems(i).Text)
         Next i
@@ -83,20 +85,22 @@ Public Class Form2
 
         If ListView5.Visible Then listviewused = ListView5
 
-        If IsNumeric(listviewused.FocusedItem.Index) Then
+        If listviewused.FocusedItem IsNot Nothing Then
             focusedlwindex = listviewused.FocusedItem.Index
         Else : focusedlwindex = 0
         End If
         Dim columcount As Integer = listviewused.Columns.Count
         ' nove slovo
-        listviewused.Items.Add("")
+        Dim noveslovo As ListViewItem = listviewused.Items.Add("")
         Dim pathfile As String = Application.StartupPath & "/new.txt"
         My.Computer.FileSystem.WriteAllText(pathfile, Nothing, False, System.Text.Encoding.Default)
         For i As Integer = 0 To (columcount - 1)
 
             ' The new entry's prompts are prefilled with the focused item's text in the same
             ' column. The dialog is placed at screen position (0, 5).
-            listviewused.Items(listviewused.Items.Count - 1).SubItems.Add(InputBox("nové", listviewused.Columns(i).Name, listviewused.Items(focusedlwindex).SubItems(i).Text, 0, 5))
+            If listviewused.Items(focusedlwindex).SubItems.Count <= i Then listviewused.Items(focusedlwindex).SubItems.Add("")
+            If noveslovo.SubItems.Count <= i Then noveslovo.SubItems.Add("")
+            noveslovo.SubItems(i).Text = InputBox("nové", listviewused.Columns(i).Name, listviewused.Items(focusedlwindex).SubItems(i).Text, 0, 5)
         Next
         ' New words
 

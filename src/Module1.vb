@@ -109,10 +109,10 @@ Module Module1
                     ' quote inside word.
                     newvetastr = newvetastr.Remove(newvetastr.Length - 1)
                     word = word.Insert(word.IndexOf(uvcez), ",")
+                    čiarkaddedint = čiarkaddedint + 1
+                    addedcommwordi.Add(wordi)
+                    rank.Add(Form1.RichTextBox2.TextLength + newvetastr.Length + word.IndexOf(","))
                 End If
-                čiarkaddedint = čiarkaddedint + 1
-                addedcommwordi.Add(wordi)
-                rank.Add(Form1.RichTextBox2.TextLength + newvetastr.Length + word.IndexOf(","))
             Catch ex As Exception
 
             End Try
@@ -124,7 +124,7 @@ Module Module1
     ''' </summary>
     Sub oprava_úvodzovkyzpozačiarky_dopredu(ByRef newvetastr As String, ByRef rank As List(Of Integer), uvdole As String)
         If oprava_úvodzovkyzpozačiarky_dopredu_boo = True AndAlso (newvetastr.Contains(uvdole & ",")) Then
-            Dim texts As String() = newvetastr.Split(New Char() {uvdole & ","})
+            Dim texts As String() = newvetastr.Split(New String() {uvdole & ","}, StringSplitOptions.None)
             Dim sum As Integer = Form1.RichTextBox2.TextLength
             For i As Integer = 0 To UBound(texts)
 
@@ -242,7 +242,7 @@ Module Module1
                     End If
 
                     If index > 0 Then
-                        rank2sum = rank2sum + index
+                        rank2sum = r2tl + index
                         rank2.Add(rank2sum)
                         rank2.Add(r2tl + countArray(index))
                         rank.AddRange(rank2)
@@ -261,7 +261,7 @@ Module Module1
     ''' </summary>
     Sub oprava_úvodzovkyzpozadvojbodky_dopredu(ByRef newvetastr As String, ByRef rank As List(Of Integer), uvdole As String)
         If oprava_úvodzovkyzpozadvojbodky_dopredu_boo = True AndAlso (newvetastr.Contains(uvdole & ":")) Then
-            Dim texts As String() = newvetastr.Split(New Char() {uvdole & ":"})
+            Dim texts As String() = newvetastr.Split(New String() {uvdole & ":"}, StringSplitOptions.None)
             Dim sum As Integer = Form1.RichTextBox2.TextLength
             For i As Integer = 0 To UBound(texts)
 
@@ -326,7 +326,7 @@ Module Module1
             newvetastr = newvetastr.Replace(":" & uvdole, ": " & uvdole)
         End If
     End Sub
-    Sub pridanie_chýbajúcich_úvodzoviek(ByRef newvetastr As String, ByRef rank As List(Of Integer), ByRef rank2 As List(Of Integer), uvdole As String, uvhore1 As String, uvhore2 As String, početúdole As Integer, početúhore As Integer, veta As String, znamienko As Char, uvaddendclause As Boolean)
+    Sub pridanie_chýbajúcich_úvodzoviek(ByRef newvetastr As String, ByRef rank As List(Of Integer), ByRef rank2 As List(Of Integer), uvdole As String, uvhore1 As String, uvhore2 As String, početúdole As Integer, početúhore As Integer, veta As String, znamienko As Char, ByRef uvaddendclause As Boolean)
         ' Runs only when the counts of lower and upper quotes differ. Fewer lower quotes adds a
         ' lower one; more lower quotes adds a straight double quote.
         If pridanie_chýbajúcich_úvodzoviek_boo = True AndAlso (početúdole <> početúhore) Then
@@ -359,7 +359,7 @@ Module Module1
                     ' lower quote.
                     Dim indexpochybnejcarky As Integer = newvetastr.IndexOf(",", newvetastr.IndexOf(uvdole)) + 1
 
-                    If Not newvetastr.Chars(indexpochybnejcarky).Equals(uvhore1) Or Not newvetastr.Chars(indexpochybnejcarky).Equals(uvhore2) Then
+                    If newvetastr.Chars(indexpochybnejcarky) <> uvhore1 And newvetastr.Chars(indexpochybnejcarky) <> uvhore2 Then
                         newvetastr = newvetastr.Insert(indexpochybnejcarky, dlznak)
                         Dim indexpochybnejcarkyltl As Integer = Form1.RichTextBox2.TextLength + indexpochybnejcarky
                         ' Only marks at or after the insert point are kept, each moved forward one
@@ -375,7 +375,7 @@ Module Module1
                         rank2.Clear()
                         Return
                     End If
-                ElseIf (newvetastr.Contains(":" & uvdole) Or newvetastr.Contains(": " & uvdole)) And (Not newvetastr.EndsWith(znamienko & uvhore1) Or Not newvetastr.EndsWith(znamienko & uvhore2)) Then
+                ElseIf (newvetastr.Contains(":" & uvdole) Or newvetastr.Contains(": " & uvdole)) And (Not newvetastr.EndsWith(znamienko & uvhore1) And Not newvetastr.EndsWith(znamienko & uvhore2)) Then
                     newvetastr = newvetastr & dlznak
                     uvaddendclause = True
                     rank.Add(Form1.RichTextBox2.TextLength + newvetastr.Length - 1)
@@ -409,16 +409,18 @@ Module Module1
 
             Dim textlength As Integer = Form1.RichTextBox2.TextLength
             ' Only marks from textlength on are kept, each moved forward one place; textlength
-            ' itself marks the added space.
-            For Each rank2hodnota In rank
-                If rank2hodnota >= textlength Then
-                    rank3.Add(rank2hodnota + 1)
-                End If
-            Next
-            rank3.Add(textlength)
+            ' itself marks the added space. A space the user declined moves nothing.
+            If newvetastr.StartsWith(" ") Then
+                For Each rank2hodnota In rank
+                    If rank2hodnota >= textlength Then
+                        rank3.Add(rank2hodnota + 1)
+                    End If
+                Next
+                rank3.Add(textlength)
 
-            rank.Clear()
-            rank.AddRange(rank3)
+                rank.Clear()
+                rank.AddRange(rank3)
+            End If
 
         End If
 
@@ -429,7 +431,7 @@ Module Module1
     ''' </summary>
     Sub odstranenie_medzery_za_úvodzovkami(ByRef newvetastr As String, uvdole As String, ByRef rank As List(Of Integer), ByRef rank2 As List(Of Integer), ByRef rank3 As List(Of Integer))
         If odstranenie_medzery_za_úvodzovkami_boo = True AndAlso (newvetastr.Contains(uvdole & Space(1))) Then
-            Dim texts As String() = newvetastr.Split(New Char() {uvdole & Space(1)})
+            Dim texts As String() = newvetastr.Split(New String() {uvdole & Space(1)}, StringSplitOptions.None)
             Dim textsum As Integer = Form1.RichTextBox2.TextLength
 
             For Each rank2hodnota In rank
@@ -486,7 +488,7 @@ Module Module1
             If dlznakOK = True Then
                 ' VB's Split function splits on the whole delimiter string, unlike String.Split
                 ' with a Char array.
-                Dim texts As String() = Split(newvetastr, " :" & uvdole)
+                Dim texts As String() = Split(newvetastr, dlznak)
                 Dim leftTextLength As Integer = Form1.RichTextBox2.TextLength
                 For Each rank2hodnota In rank
                     If rank2hodnota >= leftTextLength AndAlso rank2hodnota > 0 Then
@@ -1248,7 +1250,6 @@ Module Module1
 
                         removebackslash(dict, word, flag)
                         vzor = flag
-                        druh = prídmenadruh
 
                         ' The slash is kept at the front, as in the other flag merges.
                         Dim flags As String = dict.Substring(dict.LastIndexOf("/"))
@@ -1552,7 +1553,6 @@ Module Module1
 
                                     If wordoneforwardlower = súčetslov Then
 
-                                        vzor = súčetslov
                                         druhoneforward = číslovkadruh & násobok
                                         numberboo2 = True
                                         finddruhonef = True
@@ -1569,7 +1569,6 @@ Module Module1
                                     ' pairs joined by Or.
                                     If wordoneforwardlower.StartsWith(s) And wordoneforwardlower.EndsWith(s) Or wordoneforwardlower.StartsWith(s) And wordoneforwardlower.EndsWith(s2) Or wordoneforwardlower.StartsWith(s2) And wordoneforwardlower.EndsWith(s) Then
 
-                                        vzor = s
                                         druhoneforward = číslovkadruh & násobok
                                         numberboo2 = True
                                         finddruhonef = True
@@ -2053,7 +2052,7 @@ Module Module1
                 Dim wordonebackIng As String = String.Empty
                 If wordi - 2 >= 0 Then
 
-                    wordbackIng = words(wordi).ToLower
+                    wordbackIng = words(wordi - 2).ToLower
                     ' slovnedruhyvovete must hold key wordi - 2 here, or the indexer throws
                     ' KeyNotFoundException.
                     wordonebackIng = slovnedruhyvovete(wordi - 2)
@@ -2676,7 +2675,7 @@ Module Module1
                     ' token matches every row.
                     Dim neviemprečorbehne As String = wordMeBefore.Replace(",", "")
 
-                    For jx As Integer = 0 To oppositewords.GetUpperBound(0) - 1
+                    For jx As Integer = 0 To oppositewords.GetUpperBound(0)
                         ' Reads as: the earlier word matches column 0, and the words from here on
                         ' hold either column 1, or both column 0 and "not".
                         If oppositewords(jx, 0).Contains(neviemprečorbehne) AndAlso (wordsAfterMe.Contains(oppositewords(jx, 1)) Or wordsAfterMe.Contains(oppositewords(jx, 0)) And wordsAfterMe.Contains("not")) Then
@@ -2701,14 +2700,19 @@ Module Module1
                     Next
                 End If
             Next
-            ' After trimming, the last character is removed as the comma. Both that position and
-            ' the re-added space are marked.
+            ' A comma that the word itself starts with is taken off it. Otherwise, after trimming,
+            ' the last character is removed as the comma, and both that position and the
+            ' re-added space are marked.
             If ifcommadoneboo And fail Then
-                newvetastr = RTrim(newvetastr)
-                newvetastr = newvetastr.Remove(newvetastr.Length - 1, 1)
-                rank.Add(r2tl + newvetastr.Length - 1)
-                newvetastr = newvetastr & Space(1)
-                rank.Add(r2tl + newvetastr.Length)
+                If word.StartsWith(",") Then
+                    word = word.Remove(0, 1)
+                Else
+                    newvetastr = RTrim(newvetastr)
+                    newvetastr = newvetastr.Remove(newvetastr.Length - 1, 1)
+                    rank.Add(r2tl + newvetastr.Length - 1)
+                    newvetastr = newvetastr & Space(1)
+                    rank.Add(r2tl + newvetastr.Length)
+                End If
 
                 čiarkaddedint = čiarkaddedint - 1
                 addedcommwordi.Add(wordi)

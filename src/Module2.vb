@@ -361,7 +361,7 @@ Module Module2
         ' GetLength(1) is always 2; for example, row 4 is {"buď", "alebo"}.
         spojkakombočiarka = {{"i", "i"}, {"aj", "aj"}, {"alebo", "alebo"}, {"ani", "ani"}, {"buď", "alebo"}, {"či", "alebo"}, {"či", "či"}}
 
-        zamenasmedzi = New String() {"aký", "akých", "akými", "akýmsi", "akým", "aké", "aká", "akí", "akýsi", "ktorý", "ktorým", "ktorých", "ktorými", "ktoré", "ktorú", "ktorá", "ktorí", "ktorýsi", "ktorým", "ktorými", "ktorási", "kde", "kedy", "koľký", "koľkých", "koľké", "koľkú", " koľká", " koľkí"}
+        zamenasmedzi = New String() {"aký", "akých", "akými", "akýmsi", "akým", "aké", "aká", "akí", "akýsi", "ktorý", "ktorým", "ktorých", "ktorými", "ktoré", "ktorú", "ktorá", "ktorí", "ktorýsi", "ktorým", "ktorými", "ktorási", "kde", "kedy", "koľký", "koľkých", "koľké", "koľkú", "koľká", "koľkí"}
 
         ' zamena is a dictionary, and assigning through its indexer adds the key or replaces its
         ' value, so no Clear is needed. This sub assigns keys 0 to 4 and 6 to 8. Any other key
@@ -406,6 +406,7 @@ Module Module2
                       "neostať", "neostáva", "neostávajú", "neostane", "neostaneš", "neostanete", "neostaň", "neostanú", "neostal", "neostali", "neostávať",
                       "nezostať", "nezostáva", "nezostávajú", "nezostane", "nezostaneš", "nezostanete", "nezostaň", "nezostanú", "nezostal", "nezostali", "nezostávať"}
 
+        číslovky.Clear()
         číslovky.AddRange(New String() {"jeden", "dva", "tri", "štyri", "päť", "šesť", "sedem", "osem", "deväť", "desať",
                                         "sto", "dvesto", "tisíc", "milión", "miliarda",
                                         "jedna", "dve", "jednom", "dvoch", "troch", "štyroch", "piatich", "šiestich", "siedmych", "ôsmych", "deviatich", "desiatich",
@@ -423,6 +424,7 @@ Module Module2
                                         "jedmo", "dvojmo", "trojmo", "štvormo", "pätormo", "šesťtormo", "sedmormo", "osmormo", "deväťtormo", "desaťtormo"})
         neurcitéčíslovky = New String() {"nič", "mnoho", "niekoľko", "veľa", "málo", "všetky", "žiadne", "nulové", "zopár", "pár", "nejaké", "dáke"}
 
+        násobky.Clear()
         násobky.AddRange(New String() {"desiat", "dsať", "násť", "sto", "stá", "stoviek", "stovák", "tisíc", "tisícov", "milión", "miliarda",
                                       "milióny", "miliardy", "miliónov", "miliárd", "tich", "ín", "ina", "iny"})
 
@@ -586,6 +588,7 @@ Module Module2
                     "was't", "wasn`t", "wasn’t", "was", "were't", "weren`t", "weren’t", "were",
                     "been", "being", "began", "begun", "begin", "beginning", "started", "start", "starting", "starts", "started", "cease", "produce", "stops", "stop", "remains,", "remain", "left", "continue", "stay", "keep", "keeps", "keeped", "stoping", "ceased", "leave", "abide"}
 
+        číslovky.Clear()
         číslovky.AddRange(New String() {"zero", "one", "two", "three", "four", "five", "six", "seven", "eight", "nine", "ten",
                                         "twenty", "thirty", "forty", "fifty", "sixty", "seventy", "eighty", "ninety",
                                         "hundred", "two hundred", "thousand", "million", "billion", "tillion",
@@ -596,6 +599,7 @@ Module Module2
         ' endings, and Italian uses yet other strings. Entries are not always one character long.
         samohlásky = New String() {"’s", "`s", "s", "es"}
 
+        násobky.Clear()
         násobky.AddRange(New String() {"th", "ninety", "ty", "teen", "hundred", "thousand", "million", "miliard", "millions", "billion", "double", "triple"})
         neurcitéčíslovky = New String() {"many", "low", "all", "no", "none", "zero", "some", "few"}
         častice = New String() {"well", "least", "please", "perhaps", "however", "still", "right", "example", "probably", "barely"}
@@ -653,8 +657,8 @@ Module Module2
         dic_ed_ing_adjectives = New String() {"alarmed", "alarming",
                    "aggravated", "aggravating",
                    "amused", "amusing",
-                   "annoyed", "annoyingastonished", "astonishingastounded", "astounding",
-                   "bored", "boringcaptivated", "captivatingchallenged", "challengingcharmed", "charming",
+                   "annoyed", "annoying", "astonished", "astonishing", "astounded", "astounding",
+                   "bored", "boring", "captivated", "captivating", "challenged", "challenging", "charmed", "charming",
                    "comforted", "comforting",
                    "confused", "confusing",
                    "convinced", "convincing",
@@ -842,6 +846,7 @@ Module Module2
         pomocnéverbs = New String() {"jít", "jdu", "jdeš", "jdeme", "jdou", "jdete", "půjdu", "půjdeš", "půjdeme", "půjdou", "půjdete", "být", "je", "jsou", "jsme", "bude", "budu", "budeme", "budete", "budou", "začít", "začíná", "začne", "začneš", "začnete", "začni", "začnou", "začal", "začínajíc", "začnuvší", "začínat", "přestat", "přestává", "přestane", "přestaneš", "přestanete", "přestaň", "přestanou", "přestal", "přestávat", "zůstat", "zůstává", "zůstane", "zůstaneš", "zůstanete", "zůstaň", "zůstanou", "zůstal", "zůstávat", "nejít", "nejdu", "nejdeš", "nejdeme", "nejdou", "nejdete", "nepůjdu", "nepůjdeš", "nepůjdeme", "nepůjdou", "nepůjdete", "nebýt", "nebu", "nebudu", "nebudeme", "nebudete", "nebudou", "nezačít", "nezačíná", "nezačne", "nezačni", "nezačnou", "nezačal", "nezačnúc", "nezačnuvší", "nezačínat", "nepřestat", "nepřeměňuje", "nepřestane", "nepřestaneš", "nepřestanete", "nepřestávej", "nepřestanou", "nepřestal", "nepřestávat", "nezůstat", "nezbývá", "nezbude", "nezůstaneš", "nezůstanete", "nezůstávej", "nezůstanou", "nezbyl", "nezbývá", "nezůstat", "nezbývá", "nezbude", "nezůstaneš", "nezůstanete", "nezůstaň", "nezůstanou", "nezůstal", "nezůstávat"}
 
 
+        číslovky.Clear()
         číslovky.AddRange(New String() {"jedna", "dvě", "tři", "čtyři", "pět", "šest", "sedm", "osm", "devět", "deset",
                                         "sto", "dva", "tisíc", "milión", "miliarda",
                                         "jedna", "dvě",
@@ -857,8 +862,10 @@ Module Module2
                                          "jedny", "dvoje", "troje", "čtvery", "patero", "šestero", "Sedmero", "osmore", "deväťtore", "desaťtore",
                                         "jedno", "dvoje", "troje", "čtvery", "patero", "šesťtoro", "sedmero", "osmoro", "deväťtoro", "desaťtoro",
                                         "jedmo ", "dvojmo", "trojmo"})
+        násobky.Clear()
         násobky.AddRange(New String() {"desát", "dset", "násť", "sto", "sta", "set", "stovek", "tisíc", "tisíců", "milión", "miliarda",
                                         "milióny", "miliónů", "miliardy", "miliónov", "miliárd", "ín", "ina", "tich"})
+        častice = New String() {"nuže", "aspoň", "prosím", "snad", "však", "až", "ještě", "právě", "například", "asi", "sotva", "jen", "ostatně", "potom", "sice"}
         ' Each letter appears in both upper and lower case as a separate string.
         podstmenaflag = New String() {"K", "P", "Z", "U", "D", "M", "S", "V", "C", "H", "L", "Q", "k", "p", "z", "u", "d", "m", "s", "v", "c", "h", "l", "q"}
         prídmenaflag = New String() {"Y", "F", "E", "W", "y", "f", "e", "w"}
@@ -1040,9 +1047,11 @@ Module Module2
                 "began", "begun", "begin", "beginning", "started", "start", "starting",
                 "starts", "started", "cease", "produce", "stops", "stop", "rebuilt", "remains,",
                 "remain", "left", "continue", "stay", "keep", "stoping", "ceased", "keeps", "leave", "abide", "left"}
+        číslovky.Clear()
         číslovky.AddRange(New String() {"un", "uno", "due", "tre", "quattro", "cinque", "sei", "sette", "otto", "nove", "dieci", "venti", "trenta", "quaranta", "cinquanta", "sessanta", "ottanta", "settanta", "cento ", "mille", "milione", "milioni", "miliardo", "miliardi", "primo", "secondo", "terzo", "quarto", "quinto", "sesto", "settimo", "ottavo", "nono", "decimo"})
         koncovka = New String() {"co", "go", "o", "i", "a", "e"}
         samohlásky = New String() {"che", "i", "o", "a", "e", "tá", "tú"}
+        násobky.Clear()
         násobky.AddRange(New String() {"cesimo", "ninety", "anta", "dici", "cento", "mille", "milione", "milioni", "miliardo", "miliardi"})
 
         neurcitéčíslovky = New String() {"many", "low", "all", "no", "none", "zero", "some", "few"}

@@ -34,6 +34,11 @@ Public Class CheckTests
     End Sub
 
     <Fact>
+    Public Sub AQuoteOnALineOfItsOwnLeavesTheNextSentenceWhole()
+        Assert.Equal("Prišiel." & vbLf & """" & vbLf & "Myslím, že príde.", program.Check("Prišiel." & vbLf & """" & vbLf & "Myslím že príde."))
+    End Sub
+
+    <Fact>
     Public Sub NextSentenceButtonChecksOneSentenceAClickAndThenStartsOver()
         Dim clicks = program.Get(Function()
                                      Dim f = App.Forms.Form1

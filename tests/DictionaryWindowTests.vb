@@ -13,6 +13,8 @@ Public Class DictionaryWindowTests
         program.Run(Sub()
                         Dim f = App.Forms.Form2
                         Assert.True(f.Visible)
+                        ' A row for each line of verb.txt: only the rows past its last line are empty.
+                        Assert.InRange(f.ListView1.Items.Cast(Of ListViewItem).Count(Function(item) item.Text = String.Empty), 0, 2)
                         f.TabControl1.SelectedIndex = 0
                         f.TextBox1.Text = String.Empty
                         f.Button3.PerformClick()
@@ -33,6 +35,36 @@ Public Class DictionaryWindowTests
                         Dim edited = f.ListView1.Items.Cast(Of ListViewItem).First(Function(item) item.Text = "povedať")
                         Assert.Equal("povedanie2", edited.SubItems(columns - 1).Text)
                         Assert.Contains("povedanie2", File.ReadAllText(Application.StartupPath & "/verb.txt", Text.Encoding.Default))
+                    End Sub)
+        ' An entry from the dictionary has a single cell; the edit gives it the other columns.
+        Dim entry = program.Get(Function()
+                                    Dim item = App.Forms.Form2.ListView1.Items.Cast(Of ListViewItem).First(Function(i) i.SubItems.Count = 1 AndAlso i.Text.Contains("/"))
+                                    item.Focused = True
+                                    Return item.Text
+                                End Function)
+        program.Answer("OK", Enumerable.Repeat(Of String)(Nothing, columns - 1).Concat({"nové"}).ToArray)
+        program.Run(Sub()
+                        Dim f = App.Forms.Form2
+                        f.Button1.PerformClick()
+                        Assert.Equal("nové", f.ListView1.Items.Cast(Of ListViewItem).First(Function(item) item.Text = entry).SubItems(columns - 1).Text)
+                        Assert.Contains(vbTab & "nové" & vbTab, File.ReadAllText(Application.StartupPath & "/verb.txt", Text.Encoding.Default))
+                    End Sub)
+        ' With no row focused, Button1 edits nothing; Button2 adds an entry whose cells take the
+        ' answers in order.
+        Dim nouns = program.Get(Function()
+                                    Dim f = App.Forms.Form2
+                                    f.TabControl1.SelectedIndex = 2
+                                    If f.ListView3.FocusedItem IsNot Nothing Then f.ListView3.FocusedItem.Focused = False
+                                    f.Button1.PerformClick()
+                                    Return f.ListView3.Columns.Count
+                                End Function)
+        program.Answer("OK", Enumerable.Range(1, nouns).Select(Function(i) "nové" & i).ToArray)
+        program.Run(Sub()
+                        Dim f = App.Forms.Form2
+                        f.Button2.PerformClick()
+                        Dim added = f.ListView3.Items.Cast(Of ListViewItem).Single(Function(item) item.Text = "nové1")
+                        Assert.Equal("nové2", added.SubItems(1).Text)
+                        f.ListView3.Sorting = SortOrder.None
                         ' A click on a column header of the shown list sorts it by that column.
                         f.TabControl1.SelectedIndex = 2
                         GetType(ListView).GetMethod("OnColumnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.ListView3, {New ColumnClickEventArgs(0)})

@@ -119,6 +119,32 @@ Public Class EditorTests
                         Next
                         Assert.Equal(1, f.ToolStripComboBox2.Items.Cast(Of Object).Count(Function(size) CDbl(size) = 8.25))
                         Assert.Equal(8.25, CDbl(f.ToolStripComboBox2.SelectedItem))
+                        ' A selection over two sizes takes the chosen size as a whole.
+                        f.RichTextBox1.Select(0, f.RichTextBox1.TextLength)
+                        f.ToolStripComboBox2.SelectedIndex = f.ToolStripComboBox2.FindStringExact("14")
+                        Invoke(f.ToolStripComboBox2, "OnDropDownClosed", EventArgs.Empty)
+                        For Each start In {0, 6}
+                            f.RichTextBox1.Select(start, 5)
+                            Assert.Equal(14.0F, f.RichTextBox1.SelectionFont.SizeInPoints)
+                        Next
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub BoxesKeepTheirSizeThroughResizesBelowTheScreenWidth()
+        program.Run(Sub()
+                        Dim f = App.Forms.Form1
+                        Dim width = f.Width
+                        Dim box = f.RichTextBox1.Width
+                        Dim full = Screen.PrimaryScreen.WorkingArea.Width
+                        ' The full width scales the boxes up; the first size below it scales them back,
+                        ' and the next ones keep that size.
+                        f.Width = full
+                        For Each narrower In {full - 100, full - 150}
+                            f.Width = narrower
+                            Assert.Equal(box, f.RichTextBox1.Width)
+                        Next
+                        f.Width = width
                     End Sub)
     End Sub
 

@@ -30,6 +30,8 @@ Public Class LanguageTests
         ' The switch wrote the Slovak word lists; filesdic read them back instead of classifying.
         Assert.True(program.Get(Function() Form1.go))
         Assert.Equal(before, program.Check(Slovak))
+        ' The numerals of the other languages went with them.
+        program.Run(Sub() Assert.DoesNotContain("one", číslovky))
         ' The lists that uloz wrote come back line by line: the nouns as attributes, the twin words.
         program.Run(Sub() Assert.DoesNotContain(podstprídarray, Function(word) word.Contains(vbLf)))
         Dim twins = File.ReadAllLines(program.Get(Function() path) & "/DIC/EN/wordtwins.dic")
@@ -45,6 +47,13 @@ Public Class LanguageTests
         Choose(Function() App.Forms.Form1.ToolStripMenuItem3)
         Assert.Equal("language", program.Get(Function() App.Forms.Form1.Tn2.Text))
         Assert.Equal("I wanted to go, but it was raining.", program.Check("I wanted to go but it was raining."))
+        ' A comma before a conjunction stays in a comparison of the table, its last pair too. After
+        ' a negated verb one is added, and taken off again outside a comparison.
+        Assert.Equal("The tree was young, although the house was old.", program.Check("The tree was young, although the house was old."))
+        Assert.Equal("It wasn’t young, when it was old.", program.Check("It wasn’t young when it was old."))
+        Assert.Equal("It wasn’t late when he left.", program.Check("It wasn’t late when he left."))
+        ' The first load writes the dictionary's hyphenated words to the interjections, a line each.
+        Assert.DoesNotContain(File.ReadAllLines(program.Get(Function() path) & "/DIC/EN/interjections.txt"), Function(line) line.Contains("128-bit") And line <> "128-bit")
 
         ' English twin words: the lines of the chosen file that wordtwins.dic lacks are appended once.
         ' A folder of its own: Mono's file dialog can hang while it makes thumbnails of other files.

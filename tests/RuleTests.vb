@@ -35,6 +35,23 @@ Public Class RuleTests
     End Sub
 
     <Fact>
+    Public Sub Rule11CountsOnlyTheCommaItAdds()
+        ' No verb stands before the quote, so no comma goes in, and none is counted.
+        program.SetRules()
+        Assert.Equal("Potom kamarátovi ""ahoj"" povedal.", program.Check("Potom kamarátovi ""ahoj"" povedal."))
+        program.Run(Sub() Assert.Contains(pridaných & čiarok & "0", App.Forms.Form1.Label3.Text))
+    End Sub
+
+    <Fact>
+    Public Sub Rule10AddsNoQuoteAfterACommaThatHasOne()
+        Dim text = "Povedal „ahoj,} a potom „odišiel.".Replace("}", ChrW(&H201C))
+        program.SetRules(10)
+        Dim without = program.Check(text)
+        program.SetRules()
+        Assert.Equal(without, program.Check(text))
+    End Sub
+
+    <Fact>
     Public Sub RuleToggleChangesSettingCheckMarkAndFlagTogether()
         program.Run(Sub()
                         Dim item = App.Forms.Form1.WordWordToolStripMenuItem9

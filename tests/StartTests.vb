@@ -15,6 +15,8 @@ Public Class StartTests
                         Assert.NotEmpty(dicrid)
                         Assert.NotEmpty(dicrverb)
                         Assert.Contains("povedal", slovesa)
+                        ' Forms of a listed verb with a prefix of the dictionary's verb "domyslieť".
+                        Assert.Contains("domyslel", slovesa)
                         Assert.Contains("ach", citoslovcia)
                         Assert.NotEmpty(affSFXp)
                         Assert.NotEmpty(affSFXv)

@@ -43,6 +43,14 @@ Public Class WordClassTableTests
                         Assert.Equal(", že", table.Items(1).Text)
                         Assert.True(App.Forms.Form3.Visible)
                         Assert.False(App.Settings.show)
+                        ' A word that only begins nouns of the dictionary is classed as a noun.
+                        App.Forms.Form1.ZobraziťSlovnéDruhyToolStripMenuItem.PerformClick()
+                    End Sub)
+        program.Check("Videl abdóm.")
+        program.Run(Sub()
+                        App.Forms.Form1.ZobraziťSlovnéDruhyToolStripMenuItem.PerformClick()
+                        Dim row = App.Forms.Form3.FlowLayoutPanel1.Controls.OfType(Of ListView).Last.Items.Cast(Of ListViewItem).First(Function(item) item.Text = "abdóm")
+                        Assert.Equal(podstmenadruh.Trim, row.SubItems(1).Text.Trim)
                     End Sub)
     End Sub
 End Class
