@@ -31,7 +31,7 @@ Partial Public Class Form1
         ' ASCII double quote.
         If l = 3 Then
             uvhore2 = ChrW(&H201D)
-            uvhore1 = Chr(34)
+            uvhore1 = """"
         End If
 
         ' Any exception ends the call quietly. abet, vetaint and the other shared counters

@@ -7,7 +7,7 @@ Partial Public Class Form1
         lvd.Columns.Clear()
         l = My.Settings.lang
         ' Dropping the LF of CR LF lines keeps it off the first field of every line.
-        verbs = My.Computer.FileSystem.ReadAllText(path & con, System.Text.Encoding.Default).Replace(vbLf, "").Split(ChrW(13))
+        verbs = My.Computer.FileSystem.ReadAllText(path & con, System.Text.Encoding.Default).Replace(vbLf, "").Split(vbCr)
         Dim tda As Single
         Dim uc As Integer = verbs.GetUpperBound(0)
         tda = 0.3
@@ -29,7 +29,7 @@ Partial Public Class Form1
                 End If
 
                 If verbs(x) <> String.Empty And verbs(x) <> Nothing Then
-                    Dim slova As String() = verbs(x).Split(ChrW(9))
+                    Dim slova As String() = verbs(x).Split(vbTab)
                     For y = 0 To slova.GetUpperBound(0)
                         Dim slovo As String = slova(y).ToLower
 
@@ -81,7 +81,7 @@ Partial Public Class Form1
         End Try
 
         If My.Computer.FileSystem.FileExists(custdic) Then
-            Dim custdiclines As String() = My.Computer.FileSystem.ReadAllText(custdic).Replace(vbLf, "").Split(ChrW(13))
+            Dim custdiclines As String() = My.Computer.FileSystem.ReadAllText(custdic).Replace(vbLf, "").Split(vbCr)
             Dim ucc As Integer = custdiclines.GetUpperBound(0)
             ' The custom list shares 200 of progress, e.g. 401 lines give 0.5 per line. With one
             ' line or none, the whole 200 is added at once.
@@ -97,7 +97,7 @@ Partial Public Class Form1
                     ' Tab-separated lines are whole rows and are added without a duplicate check.
                     ' Single words are added only if slovesa does not already hold them.
                     If custword.Contains(vbTab) Then
-                        Dim slova As String() = custword.Split(ChrW(9))
+                        Dim slova As String() = custword.Split(vbTab)
                         Form2.ListView1.Items.Add("")
                         Dim li As Integer = Form2.ListView1.Items.Count - 1
                         For n = 0 To slova.GetUpperBound(0)
@@ -237,7 +237,7 @@ Partial Public Class Form1
         dicnumerals.Clear()
         dicpríslovky.Clear()
         If My.Computer.FileSystem.FileExists(dicnumepath) Then
-            dicnumerals.AddRange(My.Computer.FileSystem.ReadAllText(dicnumepath, System.Text.Encoding.UTF8).ToLower.Split(ChrW(10)))
+            dicnumerals.AddRange(My.Computer.FileSystem.ReadAllText(dicnumepath, System.Text.Encoding.UTF8).ToLower.Split(vbLf))
             For Each it In dicnumerals
                 Form2.ListView9.Items.Add(it)
             Next
@@ -248,7 +248,7 @@ Partial Public Class Form1
         ' loaded adds 100 to the bar; the rest file adds 150.
         If My.Computer.FileSystem.FileExists(dicpodstpath) And go = True Then
 
-            dicpodst.AddRange(My.Computer.FileSystem.ReadAllText(dicpodstpath, System.Text.Encoding.UTF8).ToLower.Split(ChrW(10)))
+            dicpodst.AddRange(My.Computer.FileSystem.ReadAllText(dicpodstpath, System.Text.Encoding.UTF8).ToLower.Split(vbLf))
             bari += 50
             SplashScreen3.ShowBar(bari)
             For Each slovo In dicpodst
@@ -260,7 +260,7 @@ Partial Public Class Form1
             go = False
         End If
         If My.Computer.FileSystem.FileExists(dicpridpath) And go = True Then
-            dicrid.AddRange(My.Computer.FileSystem.ReadAllText(dicpridpath, System.Text.Encoding.UTF8).ToLower.Split(ChrW(10)))
+            dicrid.AddRange(My.Computer.FileSystem.ReadAllText(dicpridpath, System.Text.Encoding.UTF8).ToLower.Split(vbLf))
             bari += 50
             SplashScreen3.ShowBar(bari)
             For Each slovo In dicrid
@@ -273,7 +273,7 @@ Partial Public Class Form1
         End If
         If My.Computer.FileSystem.FileExists(dicverbpath) And go = True Then
 
-            dicrverb.AddRange(My.Computer.FileSystem.ReadAllText(dicverbpath, System.Text.Encoding.UTF8).ToLower.Split(ChrW(10)))
+            dicrverb.AddRange(My.Computer.FileSystem.ReadAllText(dicverbpath, System.Text.Encoding.UTF8).ToLower.Split(vbLf))
             slovesa.AddRange(dicrverb)
             bari = bari + 50
             SplashScreen3.ShowBar(bari)
@@ -311,7 +311,7 @@ Partial Public Class Form1
             bari = bari + 50
 
             ' This list keeps its case, unlike the others, which are lowercased.
-            dicrrest.AddRange(My.Computer.FileSystem.ReadAllText(dicrestpath, System.Text.Encoding.UTF8).Split(ChrW(10)))
+            dicrrest.AddRange(My.Computer.FileSystem.ReadAllText(dicrestpath, System.Text.Encoding.UTF8).Split(vbLf))
             bari = bari + 50
             SplashScreen3.ShowBar(bari)
             Dim chrl As New List(Of String)

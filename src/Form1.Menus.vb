@@ -475,14 +475,14 @@ Partial Public Class Form1
         If My.Computer.FileSystem.FileExists(dicwtpath) Then
             ' The existing dictionary is split on CRLF. If dicwtpath does not exist, nothing is
             ' asked for or written.
-            Dim mystr1 = Split(My.Computer.FileSystem.ReadAllText(dicwtpath), Chr(13) & Chr(10))
+            Dim mystr1 = Split(My.Computer.FileSystem.ReadAllText(dicwtpath), vbCrLf)
             Dim liststrb1 As New StringBuilder
             If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
                 Dim filename1 As String
                 filename1 = OpenFileDialog1.FileName
 
                 If My.Computer.FileSystem.FileExists(filename1) Then
-                    For Each stl1 In Split(My.Computer.FileSystem.ReadAllText(filename1), Chr(13) & Chr(10))
+                    For Each stl1 In Split(My.Computer.FileSystem.ReadAllText(filename1), vbCrLf)
                         ' Only lines not already in the dictionary file are kept. A line repeated
                         ' inside the chosen file is kept each time, since only the existing file
                         ' is checked.
@@ -701,17 +701,17 @@ Partial Public Class Form1
     Private Sub ToolStripButton8_Click_1(sender As Object, e As EventArgs) Handles ToolStripButton8.Click
         ' Lists every rule flag currently held in M1, one per line, with name and value separated
         ' by a tab.
-        MsgBox(" odstranenie_medzery_preklepu" & vbTab & M1.odstranenie_medzery_preklepu_boo & Chr(13) & Chr(10) & _
-               "odstranenie_medzery_pred_dvojbodkou_s_úvodzovkami" & vbTab & M1.odstranenie_medzery_pred_dvojbodkou_s_úvodzovkami_boo & Chr(13) & Chr(10) & _
-               "odstranenie_medzery_za_úvodzovkami" & vbTab & M1.odstranenie_medzery_za_úvodzovkami_boo & Chr(13) & Chr(10) & _
-               "oprava_dvojbodkapridanie_medzery" & vbTab & M1.oprava_dvojbodkapridanie_medzery_boo & Chr(13) & Chr(10) & _
-               "oprava_úvodzovkyzpozadvojbodky_dopredu" & vbTab & M1.oprava_úvodzovkyzpozadvojbodky_dopredu_boo & Chr(13) & Chr(10) & _
-               "oprava_úvodzovkyodstránenie_medzery " & vbTab & M1.oprava_úvodzovkyodstránenie_medzery_boo & Chr(13) & Chr(10) & _
-               "oprava_úvodzovkyzpozačiarky_dopredu" & vbTab & M1.oprava_úvodzovkyzpozačiarky_dopredu_boo & Chr(13) & Chr(10) & _
-               "opravamedzierpred" & vbTab & M1.opravamedzierpred_boo & Chr(13) & Chr(10) & _
-               "opravamedzierza" & vbTab & M1.opravamedzierpza_boo & Chr(13) & Chr(10) & _
-               "pridanie_chýbajúcich_úvodzoviek" & vbTab & M1.pridanie_chýbajúcich_úvodzoviek_boo & Chr(13) & Chr(10) & _
-               "chýbajúca_čiarka_pred_úvodzovkami" & vbTab & M1.chýbajúca_čiarka_pred_úvodzovkami_boo & Chr(13) & Chr(10))
+        MsgBox(" odstranenie_medzery_preklepu" & vbTab & M1.odstranenie_medzery_preklepu_boo & vbCrLf & _
+               "odstranenie_medzery_pred_dvojbodkou_s_úvodzovkami" & vbTab & M1.odstranenie_medzery_pred_dvojbodkou_s_úvodzovkami_boo & vbCrLf & _
+               "odstranenie_medzery_za_úvodzovkami" & vbTab & M1.odstranenie_medzery_za_úvodzovkami_boo & vbCrLf & _
+               "oprava_dvojbodkapridanie_medzery" & vbTab & M1.oprava_dvojbodkapridanie_medzery_boo & vbCrLf & _
+               "oprava_úvodzovkyzpozadvojbodky_dopredu" & vbTab & M1.oprava_úvodzovkyzpozadvojbodky_dopredu_boo & vbCrLf & _
+               "oprava_úvodzovkyodstránenie_medzery " & vbTab & M1.oprava_úvodzovkyodstránenie_medzery_boo & vbCrLf & _
+               "oprava_úvodzovkyzpozačiarky_dopredu" & vbTab & M1.oprava_úvodzovkyzpozačiarky_dopredu_boo & vbCrLf & _
+               "opravamedzierpred" & vbTab & M1.opravamedzierpred_boo & vbCrLf & _
+               "opravamedzierza" & vbTab & M1.opravamedzierpza_boo & vbCrLf & _
+               "pridanie_chýbajúcich_úvodzoviek" & vbTab & M1.pridanie_chýbajúcich_úvodzoviek_boo & vbCrLf & _
+               "chýbajúca_čiarka_pred_úvodzovkami" & vbTab & M1.chýbajúca_čiarka_pred_úvodzovkami_boo & vbCrLf)
 
 
     End Sub

@@ -79,7 +79,7 @@ Module M1
             Next
             My.Computer.FileSystem.WriteAllText(dicpríslovkypath, String.Join(vbLf, príslovkylist), False)
         ElseIf My.Computer.FileSystem.FileExists(dicpríslovkypath) Then
-            príslovkylist.AddRange(My.Computer.FileSystem.ReadAllText(dicpríslovkypath, Text.Encoding.UTF8).Split(ChrW(10)))
+            príslovkylist.AddRange(My.Computer.FileSystem.ReadAllText(dicpríslovkypath, Text.Encoding.UTF8).Split(vbLf))
             príslovkylist.RemoveAll(Function(w) w = String.Empty)
         End If
     End Sub
