@@ -659,14 +659,12 @@ Partial Public Class Form1
         If My.Settings.opravamedzierza Then
             My.Settings.opravamedzierza = False
             WordWordToolStripMenuItem9.Checked = False
-            ' This rule's M1 flag is opravamedzierpza_boo, the name that ToolStripButton8 also
-            ' reads.
-            M1.opravamedzierpza_boo = False
+            M1.opravamedzierza_boo = False
         Else
 
             My.Settings.opravamedzierza = True
             WordWordToolStripMenuItem9.Checked = True
-            M1.opravamedzierpza_boo = True
+            M1.opravamedzierza_boo = True
         End If
     End Sub
 
@@ -709,7 +707,7 @@ Partial Public Class Form1
                "oprava_úvodzovkyodstránenie_medzery " & vbTab & M1.oprava_úvodzovkyodstránenie_medzery_boo & vbCrLf & _
                "oprava_úvodzovkyzpozačiarky_dopredu" & vbTab & M1.oprava_úvodzovkyzpozačiarky_dopredu_boo & vbCrLf & _
                "opravamedzierpred" & vbTab & M1.opravamedzierpred_boo & vbCrLf & _
-               "opravamedzierza" & vbTab & M1.opravamedzierpza_boo & vbCrLf & _
+               "opravamedzierza" & vbTab & M1.opravamedzierza_boo & vbCrLf & _
                "pridanie_chýbajúcich_úvodzoviek" & vbTab & M1.pridanie_chýbajúcich_úvodzoviek_boo & vbCrLf & _
                "chýbajúca_čiarka_pred_úvodzovkami" & vbTab & M1.chýbajúca_čiarka_pred_úvodzovkami_boo & vbCrLf)
 

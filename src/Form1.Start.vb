@@ -217,11 +217,10 @@ Partial Public Class Form1
 
         If My.Settings.opravamedzierza Then
             WordWordToolStripMenuItem9.Checked = True
-            ' The setting opravamedzierza feeds M1.opravamedzierpza_boo, whose name differs.
-            M1.opravamedzierpza_boo = True
+            M1.opravamedzierza_boo = True
         Else
             WordWordToolStripMenuItem9.Checked = False
-            M1.opravamedzierpza_boo = False
+            M1.opravamedzierza_boo = False
         End If
 
         If My.Settings.pridanie_chýbajúcich_úvodzoviek Then

@@ -6,7 +6,7 @@
 Module M1
     ' Spacing and quote rules; Form1 sets them from the settings and the nadstavenia menu.
     Public opravamedzierpred_boo As Boolean = True
-    Public opravamedzierpza_boo As Boolean = True
+    Public opravamedzierza_boo As Boolean = True
     Public oprava_úvodzovkyzpozačiarky_dopredu_boo As Boolean = True
     Public oprava_úvodzovkyodstránenie_medzery_boo As Boolean = True
     Public oprava_úvodzovkyzpozadvojbodky_dopredu_boo As Boolean = True

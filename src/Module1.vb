@@ -58,7 +58,7 @@ Module Module1
                     Return
                 End If
             End If
-            If word.StartsWith(uvcez) AndAlso opravamedzierpza_boo = True Then
+            If word.StartsWith(uvcez) AndAlso opravamedzierza_boo = True Then
                 ' For a word that is only the mark, the index after it is past the end. The
                 ' exception is swallowed and nothing changes.
                 Try

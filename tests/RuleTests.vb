@@ -59,7 +59,7 @@ Public Class RuleTests
                         item.PerformClick()
                         Assert.Equal(Not before, App.Settings.opravamedzierza)
                         Assert.Equal(Not before, item.Checked)
-                        Assert.Equal(Not before, M1.opravamedzierpza_boo)
+                        Assert.Equal(Not before, M1.opravamedzierza_boo)
                         item.PerformClick()
                     End Sub)
     End Sub
