@@ -106,7 +106,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub NadstaveniaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles slovníkyToolStripMenuItem.Click
+    Private Sub slovníkyToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles slovníkyToolStripMenuItem.Click
         Dim Response As MsgBoxResult = MsgBox(znovunačítať, MsgBoxStyle.YesNo)
         If Response = MsgBoxResult.Yes Then
             ' On Yes, the three dictionaries are reloaded after Form2 is shown. Form2 is not
@@ -543,7 +543,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub WordWordToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles WordWordToolStripMenuItem1.Click
+    Private Sub WordWordToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles WordWordToolStripMenuItem1.Click
         ' Each rule toggle flips the stored setting, the menu check mark and the matching M1 flag
         ' together, so all three agree after every click.
         If My.Settings.odstranenie_medzery_preklepu Then
@@ -557,7 +557,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub WordWordToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles WordWordToolStripMenuItem2.Click
+    Private Sub WordWordToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles WordWordToolStripMenuItem2.Click
         If My.Settings.odstranenie_medzery_pred_dvojbodkou_s_úvodzovkami Then
             My.Settings.odstranenie_medzery_pred_dvojbodkou_s_úvodzovkami = False
             WordWordToolStripMenuItem2.Checked = False
@@ -571,7 +571,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub WordwordToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles WordwordToolStripMenuItem3.Click
+    Private Sub WordwordToolStripMenuItem3_Click(sender As Object, e As EventArgs) Handles WordwordToolStripMenuItem3.Click
         If My.Settings.odstranenie_medzery_za_úvodzovkami Then
             My.Settings.odstranenie_medzery_za_úvodzovkami = False
             WordwordToolStripMenuItem3.Checked = False
