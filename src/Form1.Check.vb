@@ -118,7 +118,7 @@ Partial Public Class Form1
                             ' A terminator judged part of a date (only characters before
                             ' datumend count) records the current word index. In the first
                             ' pass that word is tagged číslovkadruh with linkvar "date", and
-                            ' comma rules skip words whose aplh is "date".
+                            ' comma rules skip words whose vzor is "date".
                             If Not hyphenIndexList.Contains(pocetslov) And i < datumend Then
                                 hyphenIndexList.Add(pocetslov)
                             End If
@@ -200,15 +200,15 @@ Partial Public Class Form1
                     Dim msgonedealloweverbflag = False
 
                     Dim pepposition As New Dictionary(Of Integer, String)
-                    ' prevstrполови is the last index of slova; both passes run from 0 to it
+                    ' wordcount is the last index of slova; both passes run from 0 to it
                     ' inclusive.
-                    Dim prevstrполови = slova.GetUpperBound(0)
+                    Dim wordcount = slova.GetUpperBound(0)
 
                     ' First pass. Each word gets a druh label and an optional linkvar. Once
                     ' containsdialog is True, later lookups are skipped. Results are stored in
                     ' typslova as "word<TAB>druh<TAB>codes<TAB>linkvar", keyed by word index,
                     ' and the second pass reads them from there.
-                    For z = 0 To prevstrполови Step 1
+                    For z = 0 To wordcount Step 1
                         Dim slovo As String = slova(z).ToLower
                         Dim containsdialog As Boolean = False
                         Dim druh = String.Empty
@@ -221,17 +221,17 @@ Partial Public Class Form1
                         Dim linkvar = String.Empty
 
                         If sloveso.Contains(slovo) Then
-                            Dim bliatko = String.Empty
+                            Dim typPomocModal = String.Empty
 
                             If modálneverbs.Contains(slovo) Then
-                                bliatko = modálnedruh
+                                typPomocModal = modálnedruh
 
                             ElseIf pomocnéverbs.Contains(slovo) Then
-                                bliatko = pomocnédruh
+                                typPomocModal = pomocnédruh
 
                             End If
 
-                            druh = slovesodruh & "/" & bliatko
+                            druh = slovesodruh & "/" & typPomocModal
                             posindex.Add(z)
                             containsdialog = True
                         End If
@@ -510,34 +510,34 @@ Partial Public Class Form1
                                             shortverb = Nothing
                                         End If
 
-                                        Dim pcdetect As Boolean = False
-                                        Dim pcfl = String.Empty
+                                        Dim verbendingfound As Boolean = False
+                                        Dim verbending = String.Empty
 
                                         For Each fl In zaponyverb
                                             If slovo.EndsWith(fl) Then
-                                                pcfl = fl
-                                                pcdetect = True
+                                                verbending = fl
+                                                verbendingfound = True
                                                 Exit For
                                             End If
                                         Next
 
-                                        If pcdetect Then
+                                        If verbendingfound Then
                                             ' detectkmen is the word without the matched
                                             ' zaponyverb ending. Example: length 7 with a
                                             ' 2-character ending keeps the first 5 characters.
-                                            Dim detectkmen As String = slovo.Remove(dlz - pcfl.Length)
+                                            Dim detectkmen As String = slovo.Remove(dlz - verbending.Length)
                                             Dim kandid = From verb As String In verblist Where verb.StartsWith(detectkmen) Select verb
 
                                             If kandid.Count > 0 Then
-                                                For Each ktovy As String In kandid
+                                                For Each candidateverb As String In kandid
                                                     If containsdialog = False Then
                                                         Dim ffwf = String.Empty
                                                         Dim verfw = String.Empty
-                                                        removebackslash(ktovy, verfw, ffwf)
+                                                        removebackslash(candidateverb, verfw, ffwf)
                                                         ' A candidate matches when the form, with or without
                                                         ' its last character, plus the same ending rebuilds
                                                         ' the word exactly.
-                                                        If (verfw.Remove(verfw.Length - 1) & pcfl).Equals(slovo) Or (verfw & pcfl).Equals(slovo) Then
+                                                        If (verfw.Remove(verfw.Length - 1) & verbending).Equals(slovo) Or (verfw & verbending).Equals(slovo) Then
                                                             paslova.Add(verfw)
                                                             containsdialog = True
                                                             druh = slovesodruh
@@ -621,7 +621,7 @@ Partial Public Class Form1
                     Dim nextcompliancecounter As Integer = 0
                     Dim lastverb As Integer = 0
                     Dim indextemp As Integer = -1
-                    Dim killaplhaterm As Boolean = False
+                    Dim pomverbfindodsebaboo As Boolean = False
                     Dim pozicia As Integer
                     ' A sentence read from its leading space keeps it; only a missing one is asked
                     ' about at the end.
@@ -630,9 +630,9 @@ Partial Public Class Form1
                     ' Second pass. Words are visited in order, using the previous word's state
                     ' (predslovo, currentLV, lvclass) and a look at the next words. This pass
                     ' settles the final tags, adds commas and builds newvetastr.
-                    For c = 0 To prevstrполови Step 1
+                    For c = 0 To wordcount Step 1
                         Dim nextprednp As String = String.Empty
-                        Dim aplh As String = String.Empty
+                        Dim vzor As String = String.Empty
                         Dim candidateword As String = slova(c)
                         Dim nexttriedpp As Boolean = False
                         Dim nextcontainsdialog As Boolean = False
@@ -659,7 +659,7 @@ Partial Public Class Form1
                         Dim aktslovo As String = candidateword.ToLower.Trim
                         ' nextLV is set only when the next word has a typslova entry and is
                         ' never cleared, so otherwise it keeps the last value assigned.
-                        If c < prevstrполови Then
+                        If c < wordcount Then
                             nextpp = slova(c + 1)
 
                             If typslova.ContainsKey(c + 1) Then
@@ -669,7 +669,7 @@ Partial Public Class Form1
 
                         End If
 
-                        If c + 1 < prevstrполови Then
+                        If c + 1 < wordcount Then
                             nextnextprednp = slova(c + 2)
                         End If
 
@@ -717,7 +717,7 @@ Partial Public Class Form1
                                     If Not pomocnéverbs.Contains(predslovo) And Not modálneverbs.Contains(predslovo) Then
                                         nextprednp = spojkydruh
 
-                                    ElseIf currentLV.Contains(pomocnédruh) Or currentLV.Contains(modálnedruh) Or c = prevstrполови Or currentLV.Equals(zamenodruh) Or nextLV.Equals(zamenodruh) Then
+                                    ElseIf currentLV.Contains(pomocnédruh) Or currentLV.Contains(modálnedruh) Or c = wordcount Or currentLV.Equals(zamenodruh) Or nextLV.Equals(zamenodruh) Then
                                         nextprednp = príslovkydruh
 
                                     ElseIf currentLV.Contains(pomocnédruh) And nextLV.Equals(prídmenadruh) Then
@@ -736,14 +736,14 @@ Partial Public Class Form1
                                 splits = typslova(c).Split(vbTab)
                                 nextprednp = splits(1)
                                 If splits.Length > 3 Then
-                                    aplh = splits(3)
+                                    vzor = splits(3)
                                 End If
                                 nexttriedpp = True
 
-                                If currentLV = zamenodruh And aplh = "7" And l = 3 Then
-                                    aplh = "8"
-                                    kodzamensub(aplh, kodslova)
-                                    typslova(c) = aktslovo & vbTab & nextprednp & vbTab & kodslova & vbTab & aplh
+                                If currentLV = zamenodruh And vzor = "7" And l = 3 Then
+                                    vzor = "8"
+                                    kodzamensub(vzor, kodslova)
+                                    typslova(c) = aktslovo & vbTab & nextprednp & vbTab & kodslova & vbTab & vzor
 
                                 End If
                             End If
@@ -751,13 +751,13 @@ Partial Public Class Form1
                             ' A contraction that has a tag is re-tagged slovesodruh with
                             ' pomocnédruh.
                             If nexttriedpp And contractiondetect Then
-                                aplh = aktslovo & nextprednp & aplh
+                                vzor = aktslovo & nextprednp & vzor
                                 nextprednp = slovesodruh & vbTab & pomocnédruh
-                                kodzamensub(aplh, kodslova)
+                                kodzamensub(vzor, kodslova)
                             End If
 
-                            IDmoreclass(aktslovo, nextprednp, aplh, nexttriedpp, l, nextstrword, nextnextprednp, predslovo, currentLV, nextLV, lvclass, nextcontainsdialog, vpreposition, typslova, posindex, sloveso, paslova, pozicia, dlzkaoľh, c, dlzcurrstslovovar, prevstrполови, altercompliance, indextemp)
-                            číslovkyurčenie(candidateword, aktslovo, nextstrword, nextpp, predslovo, c, currentLV, nextLV, nextprednp, aplh, lvclass, nexttriedpp, nextcontainsdialog, číslovky, typslova)
+                            IDmoreclass(aktslovo, nextprednp, vzor, nexttriedpp, l, nextstrword, nextnextprednp, predslovo, currentLV, nextLV, lvclass, nextcontainsdialog, vpreposition, typslova, posindex, sloveso, paslova, pozicia, dlzkaoľh, c, dlzcurrstslovovar, wordcount, altercompliance, indextemp)
+                            číslovkyurčenie(candidateword, aktslovo, nextstrword, nextpp, predslovo, c, currentLV, nextLV, nextprednp, vzor, lvclass, nexttriedpp, nextcontainsdialog, číslovky, typslova)
 
                             If nexttriedpp Then
                                 comma_from_conjuctions_back_to_front(candidateword, nextprednp, newvetastr, ciarkapozicie, dlzkaoľh)
@@ -805,12 +805,12 @@ Partial Public Class Form1
                                 Dim koniec As String = String.Empty
                                 remove(aktslovo, dlzcurrstslovovar, zaciatok, koniec, dlzpref2)
 
-                                Dim pomtrystruct As New List(Of String)
+                                Dim podstlist As New List(Of String)
                                 If nexttriedpp = False Then
 
-                                    Dim newzacd = From h As String In dicpodst Where h.StartsWith(zaciatok) Select h
-                                    pomtrystruct.AddRange(newzacd)
-                                    určenieslovnéhodruhofast(aktslovo, pomtrystruct, affPFXp, affSFXp, nexttriedpp, nextprednp, aplh, dlzcurrstslovovar, podstmenadruh, dicpodst)
+                                    Dim podstkandid = From h As String In dicpodst Where h.StartsWith(zaciatok) Select h
+                                    podstlist.AddRange(podstkandid)
+                                    určenieslovnéhodruhofast(aktslovo, podstlist, affPFXp, affSFXp, nexttriedpp, nextprednp, vzor, dlzcurrstslovovar, podstmenadruh, dicpodst)
 
                                     If nextprednp.Contains(podstmenadruh) Then
                                         podstindex.Add(c)
@@ -819,19 +819,19 @@ Partial Public Class Form1
                                 End If
 
                                 If nexttriedpp = False Then
-                                    Dim id As New List(Of String)
-                                    Dim newziddynprid = From h As String In dicrid Where h.StartsWith(koniec) Select h
+                                    Dim pridlist As New List(Of String)
+                                    Dim pridkandid = From h As String In dicrid Where h.StartsWith(koniec) Select h
 
-                                    id.AddRange(newziddynprid)
+                                    pridlist.AddRange(pridkandid)
 
-                                    určenieslovnéhodruhofast(aktslovo, id, affPFXa, affSFXa, nexttriedpp, nextprednp, aplh, dlzcurrstslovovar, prídmenadruh, dicrid)
-                                    IDpartofspeechrest(aktslovo, dlzcurrstslovovar, l, nextprednp, aplh, nexttriedpp)
+                                    určenieslovnéhodruhofast(aktslovo, pridlist, affPFXa, affSFXa, nexttriedpp, nextprednp, vzor, dlzcurrstslovovar, prídmenadruh, dicrid)
+                                    IDpartofspeechrest(aktslovo, dlzcurrstslovovar, l, nextprednp, vzor, nexttriedpp)
 
                                 End If
 
-                                Idmoreclasslike_like(aktslovo, nextprednp, aplh, nexttriedpp, l, nextstrword, nextnextprednp, predslovo, currentLV, nextLV, lvclass, nextcontainsdialog, vpreposition, typslova, posindex, sloveso, paslova, pozicia, dlzkaoľh, c, dlzcurrstslovovar, prevstrполови, altercompliance, indextemp)
-                                slovesodourčenie(slova, prevstrполови, aktslovo, nextstrword, predslovo, currentLV, nextLV, lvclass, l, nextprednp,
-                                                 aplh, nexttriedpp, contobjinverb, nextcontainsdialog, gercontainable, killaplhaterm, vpreposition,
+                                Idmoreclasslike_like(aktslovo, nextprednp, vzor, nexttriedpp, l, nextstrword, nextnextprednp, predslovo, currentLV, nextLV, lvclass, nextcontainsdialog, vpreposition, typslova, posindex, sloveso, paslova, pozicia, dlzkaoľh, c, dlzcurrstslovovar, wordcount, altercompliance, indextemp)
+                                slovesodourčenie(slova, wordcount, aktslovo, nextstrword, predslovo, currentLV, nextLV, lvclass, l, nextprednp,
+                                                 vzor, nexttriedpp, contobjinverb, nextcontainsdialog, gercontainable, pomverbfindodsebaboo, vpreposition,
                                                  typslova, posindex, sloveso, paslova, pozicia, dlzkaoľh, c, dlzcurrstslovovar, pepposition, detectcontraction, altercompliance)
 
                                 If nextprednp.Contains(podstmenadruh) Then
@@ -839,26 +839,26 @@ Partial Public Class Form1
                                 End If
 
                                 If nexttriedpp = False Then
-                                    Dim newzidynrest = From h As String In dicrrest Where aktslovo.StartsWith(h) Select h
-                                    Dim newzidynrest2 As New List(Of String)
-                                    newzidynrest2.AddRange(newzidynrest)
+                                    Dim restkandid = From h As String In dicrrest Where aktslovo.StartsWith(h) Select h
+                                    Dim restlist As New List(Of String)
+                                    restlist.AddRange(restkandid)
 
-                                    IDpartofspeechrestflag(aktslovo, nextstrword, currentLV, nextLV, l, nextprednp, aplh, nexttriedpp, newzidynrest)
+                                    IDpartofspeechrestflag(aktslovo, nextstrword, currentLV, nextLV, l, nextprednp, vzor, nexttriedpp, restkandid)
 
                                     Dim podstinrest = From h As String In dicpodst Where h.StartsWith(aktslovo) Select h
-                                    newzidynrest2.AddRange(podstinrest)
+                                    restlist.AddRange(podstinrest)
 
-                                    IDpartofspeechprípony(aktslovo, currentLV, l, nextprednp, aplh, nexttriedpp, newzidynrest2)
-                                    IDpartofspeechrestbezkoncovky(aktslovo, l, nextprednp, aplh, nexttriedpp, newzidynrest2)
+                                    IDpartofspeechprípony(aktslovo, currentLV, l, nextprednp, vzor, nexttriedpp, restlist)
+                                    IDpartofspeechrestbezkoncovky(aktslovo, l, nextprednp, vzor, nexttriedpp, restlist)
 
 
                                 End If
 
-                                IDpartofspeechprídavnémenoakopríslovka(aktslovo, dlzcurrstslovovar, l, nextprednp, aplh, nexttriedpp, typslova, c)
+                                IDpartofspeechprídavnémenoakopríslovka(aktslovo, dlzcurrstslovovar, l, nextprednp, vzor, nexttriedpp, typslova, c)
 
-                                IDpartofspeechsamohlásky(aktslovo, dlzcurrstslovovar, nextprednp, aplh, nexttriedpp)
+                                IDpartofspeechsamohlásky(aktslovo, dlzcurrstslovovar, nextprednp, vzor, nexttriedpp)
 
-                                IDpartofspeechpodobnosť(aktslovo, dlzcurrstslovovar, l, nextprednp, aplh, nexttriedpp)
+                                IDpartofspeechpodobnosť(aktslovo, dlzcurrstslovovar, l, nextprednp, vzor, nexttriedpp)
 
                                 If nexttriedpp = False And detectcontraction Then
                                     nextprednp = podstmenadruh & alebo & slovesodruh
@@ -898,11 +898,11 @@ Partial Public Class Form1
                                             Next
                                         End If
 
-                                        Dim statdetgerefekt As Boolean = False
+                                        Dim helpverbprevcurr As Boolean = False
                                         Dim nonverbprevcurr As Boolean = Not (currentLV.Equals(slovesodruh) Or nextLV.Equals(slovesodruh))
-                                        statdetgerefekt = currentLV.Contains(pomocnédruh) Or nextLV.Contains(pomocnédruh)
+                                        helpverbprevcurr = currentLV.Contains(pomocnédruh) Or nextLV.Contains(pomocnédruh)
 
-                                        If (Not nonverbprevcurr And statdetgerefekt) Or exceptionboolean Or
+                                        If (Not nonverbprevcurr And helpverbprevcurr) Or exceptionboolean Or
                                             (predložkapred.Contains(predslovo) Or predložkapred.Contains(nextpp)) Or c = 0 Then
                                             nextprednp = podstmenadruh & ger
                                             Do While posindex.Contains(gerindex)
@@ -973,7 +973,7 @@ Partial Public Class Form1
 
                                     ' No comma when either word already has one, or when the
                                     ' word belongs to a date.
-                                    If Not candidateword.Contains(",") And Not predslovo.EndsWith(",") And aplh <> "date" Then
+                                    If Not candidateword.Contains(",") And Not predslovo.EndsWith(",") And vzor <> "date" Then
 
                                         If l = 3 And adjectives.Contains(predslovo.ToLower) Then
                                             typslova(c - 1) = predslovo & vbTab & prídmenadruh
@@ -1306,7 +1306,7 @@ Partial Public Class Form1
                                             ' deliminclause requires posindex words on both
                                             ' sides, as judged against the last spojkydruh index
                                             ' kept in indextemp.
-                                            verb_before_and_after_special(vbbabefore, vbbaafter, posindex, altercompliance, indextemp, c, prevstrполови)
+                                            verb_before_and_after_special(vbbabefore, vbbaafter, posindex, altercompliance, indextemp, c, wordcount)
                                             Dim deliminclause = False
                                             If vbbaafter And vbbabefore Then
                                                 deliminclause = True
@@ -1391,8 +1391,8 @@ Partial Public Class Form1
                                 End If
 
                                 If l = 3 Then
-                                    comma_add_subbordinating_conjuction_start(candidateword, nextprednp, aplh, newvetastr, ciarkapozicie, dlzkaoľh, c, pocetpridanychčiarok, posindex, indextemp, altercompliance, prevstrполови, noquantothers, slova)
-                                    comma_correct_from_depended_conjuctions(candidateword, aktslovo, predslovo, nextprednp, aplh, newvetastr, ciarkapozicie, dlzkaoľh, c, slova, pocetpridanychčiarok, noquantothers)
+                                    comma_add_subbordinating_conjuction_start(candidateword, nextprednp, vzor, newvetastr, ciarkapozicie, dlzkaoľh, c, pocetpridanychčiarok, posindex, indextemp, altercompliance, wordcount, noquantothers, slova)
+                                    comma_correct_from_depended_conjuctions(candidateword, aktslovo, predslovo, nextprednp, vzor, newvetastr, ciarkapozicie, dlzkaoľh, c, slova, pocetpridanychčiarok, noquantothers)
 
                                 End If
                             End If
@@ -1404,18 +1404,18 @@ Partial Public Class Form1
 
                                 Dim corrcandword = candidateword
 
-                                For Each sdzivotips As String In zamenasmedzi
+                                For Each zameno As String In zamenasmedzi
                                     If Not predslovo.Contains(",") And Not spojkyakočiarky.Contains(predslovo) And Not exceptaiajanialeboči.Contains(nextpp) And Not spojkyakočiarky.Contains(candidateword) And Not spojkysčiarkou.Contains(predslovo) Then
                                         If Not predložkapred.Contains(predslovo) Then
-                                            If sdzivotips.Equals(candidateword) Then
+                                            If zameno.Equals(candidateword) Then
 
                                                 Dim nopress As Boolean = False
                                                 Dim vbp As Boolean = False
-                                                verb_before_and_after_special(vbp, nopress, posindex, altercompliance, indextemp, c, prevstrполови)
+                                                verb_before_and_after_special(vbp, nopress, posindex, altercompliance, indextemp, c, wordcount)
 
                                                 If nopress And vbp Then
 
-                                                    candidateword = candidateword.Replace(sdzivotips, ", " & sdzivotips)
+                                                    candidateword = candidateword.Replace(zameno, ", " & zameno)
                                                     ciarkapozicie.Add(RichTextBox2.TextLength + newvetastr.Length - 1)
                                                     pocetpridanychčiarok = pocetpridanychčiarok + 1
                                                     noquantothers.Add(c)
@@ -1427,7 +1427,7 @@ Partial Public Class Form1
                                         End If
                                     End If
 
-                                    If predložkapred.Contains(candidateword) And Not predslovo.Contains(",") And nextpp = sdzivotips Then
+                                    If predložkapred.Contains(candidateword) And Not predslovo.Contains(",") And nextpp = zameno Then
                                         If Not (pomocnédruh.Contains(currentLV) And modálnedruh.Contains(nextLV)) Then
                                             candidateword = candidateword.Replace(candidateword, ", " & candidateword)
                                             ciarkapozicie.Add(RichTextBox2.TextLength + newvetastr.Length - 1)
@@ -1449,14 +1449,14 @@ Partial Public Class Form1
                                 ' When l is above 2, a pomocnédruh or modálnedruh word takes a
                                 ' comma when the next word is the last one and is tagged
                                 ' zamenodruh.
-                                If (nextprednp.Contains(modálnedruh) Or nextprednp.Contains(pomocnédruh)) And nextLV.Contains(zamenodruh) And c + 1 = prevstrполови Then
+                                If (nextprednp.Contains(modálnedruh) Or nextprednp.Contains(pomocnédruh)) And nextLV.Contains(zamenodruh) And c + 1 = wordcount Then
                                     newvetastr = newvetastr.TrimEnd
                                     candidateword = candidateword.Replace(candidateword, ", " & candidateword)
                                     ciarkapozicie.Add(RichTextBox2.TextLength + newvetastr.Length)
                                     pocetpridanychčiarok = pocetpridanychčiarok + 1
                                     noquantothers.Add(c)
                                 End If
-                            ElseIf c = prevstrполови And recnickeot.Contains(aktslovo) And index = "?" Then
+                            ElseIf c = wordcount And recnickeot.Contains(aktslovo) And index = "?" Then
                                 newvetastr = newvetastr.TrimEnd
                                 candidateword = candidateword.Replace(candidateword, ", " & candidateword)
                                 ciarkapozicie.Add(RichTextBox2.TextLength + newvetastr.Length)
@@ -1466,7 +1466,7 @@ Partial Public Class Form1
                             End If
 
 
-                            chýbajúca_čiarka_pred_úvodzovkami(candidateword, newvetastr, ciarkapozicie, predslovo, nextpp, c, checkhyphen, prevstrполови, pocetpridanychčiarok, posindex, indextemp, noquantothers)
+                            chýbajúca_čiarka_pred_úvodzovkami(candidateword, newvetastr, ciarkapozicie, predslovo, nextpp, c, checkhyphen, wordcount, pocetpridanychčiarok, posindex, indextemp, noquantothers)
                             opravamedzier(candidateword, newvetastr, ciarkapozicie, dlzcurrstslovovar)
                             ' indextemp keeps the index of the latest spojkydruh word for the
                             ' verb_before_and_after_special checks.
@@ -1484,10 +1484,10 @@ Partial Public Class Form1
                             ' iteration.
                             predslovo = candidateword
                             currentLV = nextprednp
-                            lvclass = aplh
-                            If aplh <> String.Empty Then
-                                If aplh.Length < 3 Then
-                                    For Each co As String In aplh
+                            lvclass = vzor
+                            If vzor <> String.Empty Then
+                                If vzor.Length < 3 Then
+                                    For Each co As String In vzor
                                         If koddruhov.ContainsKey(co) Then
                                             kodslova = kodslova & koddruhov(co) & vbTab
                                         End If
@@ -1519,7 +1519,7 @@ Partial Public Class Form1
 
                                 If aktslovo.EndsWith(nouns) Then
                                     nextprednp = podstmenadruh
-                                    aplh = nouns
+                                    vzor = nouns
                                     Exit For
                                 End If
 
@@ -1528,7 +1528,7 @@ Partial Public Class Form1
 
                                 If aktslovo.EndsWith(verbs) Then
                                     nextprednp = slovesodruh
-                                    aplh = verbs
+                                    vzor = verbs
                                     Exit For
                                 End If
                             Next
@@ -1536,14 +1536,14 @@ Partial Public Class Form1
 
                         Try
                             ' A combined tag longer than 10 characters keeps only the part
-                            ' before "/", and the rest goes to aplh. The stored entry is
+                            ' before "/", and the rest goes to vzor. The stored entry is
                             ' removed so 1317 stores the simplified tag. A value without "/"
                             ' splits into one part, and the catch leaves it as it was.
                             If nextprednp.Contains("/") And nextprednp.Length > 10 Then
 
                                 Dim NPsplits() As String = nextprednp.Split("/"c)
                                 nextprednp = NPsplits(0)
-                                aplh = aplh & NPsplits(1)
+                                vzor = vzor & NPsplits(1)
                                 typslova.Remove(c)
 
                             End If
@@ -1556,9 +1556,9 @@ Partial Public Class Form1
                         If typslova.ContainsKey(c) = False Then
 
                             If nextprednp = zamenodruh Then
-                                kodzamensub(aplh, kodslova)
+                                kodzamensub(vzor, kodslova)
                             End If
-                            typslova.Add(c, candidateword & vbTab & nextprednp & vbTab & kodslova & vbTab & aplh)
+                            typslova.Add(c, candidateword & vbTab & nextprednp & vbTab & kodslova & vbTab & vzor)
 
                         End If
 
@@ -1685,22 +1685,22 @@ Partial Public Class Form1
                     ' output slots 0, 1, then the comma at 2, then 3, 4, 5. A repeated key
                     ' makes Add throw, and the catch then stops the copy, so later characters
                     ' keep the box's current font.
-                    Dim nightvshort = 0
+                    Dim oddfontindex = 0
 
                     Try
                         For Each tivfont As KeyValuePair(Of Integer, Font) In dictfontcolor
                             If ciarkapozicie.Contains(tivfont.Key) Then
                                 For Each posit In ciarkapozicie
                                     If posit = tivfont.Key Then
-                                        If oddfontvshort.ContainsKey(nightvshort) = False Then
-                                            oddfontvshort.Add(nightvshort, tivfont.Value)
+                                        If oddfontvshort.ContainsKey(oddfontindex) = False Then
+                                            oddfontvshort.Add(oddfontindex, tivfont.Value)
                                         End If
                                     End If
                                 Next
-                                nightvshort = nightvshort + 1
+                                oddfontindex = oddfontindex + 1
                             End If
-                            oddfontvshort.Add(nightvshort, tivfont.Value)
-                            nightvshort = nightvshort + 1
+                            oddfontvshort.Add(oddfontindex, tivfont.Value)
+                            oddfontindex = oddfontindex + 1
                         Next
                     Catch ex As Exception
 
