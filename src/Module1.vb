@@ -153,7 +153,7 @@ Module Module1
         If oprava_úvodzovkyodstránenie_medzery_boo = True AndAlso (newvetastr.Contains(", " & uvdole) Or newvetastr.Contains(", " & uvhore1) Or newvetastr.Contains(", " & uvhore2) Or newvetastr.Contains("," & uvdole) Or newvetastr.Contains("," & uvhore1) Or newvetastr.Contains("," & uvhore2)) Then
 
             Dim sb As New System.Text.StringBuilder()
-            Dim násobosvislski As String = "nepárne"
+            Dim parita As String = "nepárne"
             Dim countArray As New Dictionary(Of Integer, String)
             Dim countij As Boolean = False
             Dim skippingnext As Boolean = False
@@ -161,10 +161,10 @@ Module Module1
             ' Quote characters of all three kinds are counted together. Odd occurrences are
             ' treated as opening quotes and even ones as closing quotes.
             For j As Integer = 0 To newvetastr.Length - 1
-                Dim J2 As String = newvetastr(j)
-                If J2 = uvdole Or J2 = uvhore1 Or J2 = uvhore2 Then
-                    If násobosvislski = "nepárne" Then
-                        násobosvislski = "párne"
+                Dim znak As String = newvetastr(j)
+                If znak = uvdole Or znak = uvhore1 Or znak = uvhore2 Then
+                    If parita = "nepárne" Then
+                        parita = "párne"
 
                         If j > 2 Then
                             másmedzeru = newvetastr(j - 2) & newvetastr(j - 1) & newvetastr(j)
@@ -177,7 +177,7 @@ Module Module1
                             ' space that followed it is skipped: ',“ slovo' becomes ', “slovo'.
                             If másmedzeru = "," & uvdole Or másmedzeru = "," & uvhore1 Or másmedzeru = "," & uvhore2 Then
                                 sb.Append(Space(1))
-                                sb.Append(J2)
+                                sb.Append(znak)
                                 countij = True
                                 ' Keys are positions in the old string. Add throws on a repeated
                                 ' key, but j only grows.
@@ -187,14 +187,14 @@ Module Module1
                                     skippingnext = True
                                 End If
                             Else
-                                sb.Append(J2)
+                                sb.Append(znak)
                             End If
                         Else
-                            sb.Append(J2)
+                            sb.Append(znak)
                         End If
 
-                    ElseIf násobosvislski = "párne" Then
-                        násobosvislski = "nepárne"
+                    ElseIf parita = "párne" Then
+                        parita = "nepárne"
                         If j + 1 <= newvetastr.Length Then
                             If j > 2 Then
                                 másmedzeru = newvetastr(j - 2) & newvetastr(j - 1) & newvetastr(j)
@@ -202,20 +202,20 @@ Module Module1
                                 ' A closing quote after ", " loses that space.
                                 If másmedzeru = ", " & uvdole Or másmedzeru = ", " & uvhore1 Or másmedzeru = ", " & uvhore2 Then
                                     sb.Remove(sb.Length - 1, 1)
-                                    sb.Append(J2)
+                                    sb.Append(znak)
                                     countij = True
                                     countArray.Add(j - 1, j)
                                 Else
-                                    sb.Append(J2)
+                                    sb.Append(znak)
                                 End If
                             Else
-                                sb.Append(J2)
+                                sb.Append(znak)
                             End If
                         End If
                     End If
                 Else
                     If skippingnext = False Then
-                        sb.Append(J2)
+                        sb.Append(znak)
                     Else
                         skippingnext = False
                     End If
@@ -585,7 +585,7 @@ Module Module1
                     lv.FullRowSelect = True
                     lv.MultiSelect = True
 
-                    Dim polovica_zuzita As Integer = 100
+                    Dim summarylength As Integer = 100
                     Dim podst As Integer = 0
                     Dim prid As Integer = 0
                     Dim casti As Integer = 0
@@ -597,15 +597,15 @@ Module Module1
                     orderslovnedruhyByKey.Sort()
                     For Each key As Integer In orderslovnedruhyByKey
 
-                        Dim polovicadvatabuky As String() = Split(slovnedruhyvovete(key), vbTab)
+                        Dim fields As String() = Split(slovnedruhyvovete(key), vbTab)
 
                         ' A single entry with an empty word field is skipped; with two or more
                         ' entries, empty ones are shown too.
-                        If Not polovicadvatabuky(0) = String.Empty Or slovnedruhyvovete.Count > 1 Then
+                        If Not fields(0) = String.Empty Or slovnedruhyvovete.Count > 1 Then
 
                             Dim firstrowinserted As Boolean = False
 
-                            Dim word2 As String = polovicadvatabuky(1)
+                            Dim word2 As String = fields(1)
                             If word2 = podstmenadruh Then
                                 podst = podst + 1
                             ElseIf word2 = prídmenadruh Then
@@ -625,7 +625,7 @@ Module Module1
                                     ' Key 0 creates the three rows that later keys extend, so this
                                     ' layout needs key 0 present and sorted first.
                                     If key = 0 Then
-                                        .Items.Add(polovicadvatabuky(0)).UseItemStyleForSubItems = True
+                                        .Items.Add(fields(0)).UseItemStyleForSubItems = True
                                         .Items(0).ForeColor = Color.White
                                         .Items(0).BackColor = Color.Black
                                         For Each added In addedcommwordi
@@ -633,32 +633,32 @@ Module Module1
                                                 .Items(0).BackColor = Color.BurlyWood
                                             End If
                                         Next
-                                        .Items.Add(polovicadvatabuky(1))
+                                        .Items.Add(fields(1))
                                         .Items(1).UseItemStyleForSubItems = True
                                         Dim detailX As String = String.Empty
                                         Dim detailY As String = String.Empty
-                                        If polovicadvatabuky.Count > 3 Then
-                                            detailX = polovicadvatabuky(2)
-                                            detailY = polovicadvatabuky(3)
+                                        If fields.Count > 3 Then
+                                            detailX = fields(2)
+                                            detailY = fields(3)
                                         End If
                                         .Items.Add(detailX & detailY).BackColor = Color.Firebrick
                                         .Items(2).ForeColor = Color.Snow
                                         .Items(2).UseItemStyleForSubItems = True
                                     Else
-                                        .Items(0).SubItems.Add(polovicadvatabuky(0)).ForeColor = Color.White
+                                        .Items(0).SubItems.Add(fields(0)).ForeColor = Color.White
                                         .Items(0).UseItemStyleForSubItems = True
                                         For Each added In addedcommwordi
                                             If added = key Then
                                                 .Items(0).BackColor = Color.BurlyWood
                                             End If
                                         Next
-                                        .Items(1).SubItems.Add(polovicadvatabuky(1))
+                                        .Items(1).SubItems.Add(fields(1))
                                         .Items(1).UseItemStyleForSubItems = True
                                         Dim detailX As String = String.Empty
                                         Dim detailY As String = String.Empty
-                                        If polovicadvatabuky.Count > 3 Then
-                                            detailX = polovicadvatabuky(2)
-                                            detailY = polovicadvatabuky(3)
+                                        If fields.Count > 3 Then
+                                            detailX = fields(2)
+                                            detailY = fields(3)
                                         End If
                                         .Items(2).SubItems.Add(detailX & detailY).ForeColor = Color.Snow
                                         .Items(2).UseItemStyleForSubItems = True
@@ -683,12 +683,12 @@ Module Module1
                                         firstrowinserted = True
 
                                         Dim space As Integer = s_pocet.Length
-                                        polovica_zuzita = space
+                                        summarylength = space
 
                                     End If
                                 ElseIf classshow = 1 Then
                                     Dim lastrowindex As Integer = .Items.Count
-                                    .Items.Add(polovicadvatabuky(0)).UseItemStyleForSubItems = False
+                                    .Items.Add(fields(0)).UseItemStyleForSubItems = False
                                     .Items(lastrowindex).BackColor = Color.Black
                                     .Items(lastrowindex).ForeColor = Color.Snow
                                     For Each added In addedcommwordi
@@ -696,12 +696,12 @@ Module Module1
                                             .Items(lastrowindex).BackColor = Color.BurlyWood
                                         End If
                                     Next
-                                    .Items(lastrowindex).SubItems.Add(polovicadvatabuky(1)).BackColor = Color.Firebrick
+                                    .Items(lastrowindex).SubItems.Add(fields(1)).BackColor = Color.Firebrick
 
-                                    If polovicadvatabuky.Count > 3 Then
+                                    If fields.Count > 3 Then
 
-                                        Dim detailX As String = polovicadvatabuky(2)
-                                        Dim detailY As String = polovicadvatabuky(3)
+                                        Dim detailX As String = fields(2)
+                                        Dim detailY As String = fields(3)
                                         .Items(lastrowindex).SubItems.Add(detailX & detailY).BackColor = Color.GhostWhite
                                         .Items(lastrowindex).ForeColor = Color.Snow
                                     End If
@@ -752,8 +752,8 @@ Module Module1
                             lv.Height = 50 + lv.TopItem.Bounds.Height * 3
                             ' The width adds the summary length scaled by font size: a
                             ' 60-character summary at 8.25 points adds 60 × 8.25 / 1.5 = 330
-                            ' pixels. polovica_zuzita stays 100 when no summary was added.
-                            lv.Width = xpos + polovica_zuzita * Control.DefaultFont.SizeInPoints / 1.5
+                            ' pixels. summarylength stays 100 when no summary was added.
+                            lv.Width = xpos + summarylength * Control.DefaultFont.SizeInPoints / 1.5
 
 
                         ElseIf classshow = 1 Then
@@ -1741,10 +1741,10 @@ Module Module1
             ' of the matching form picks the value at the same index in kodverbs.
             For i As Integer = 0 To UBound(verbs)
                 If i < 4 Then
-                    Dim polovicadvatabukytwoform As String() = Split(verbs(i), vbTab)
-                    If polovicadvatabukytwoform.Contains(wordlower) Then
-                        For y As Integer = 0 To UBound(polovicadvatabukytwoform)
-                            If polovicadvatabukytwoform(y) = wordlower Then
+                    Dim verbforms As String() = Split(verbs(i), vbTab)
+                    If verbforms.Contains(wordlower) Then
+                        For y As Integer = 0 To UBound(verbforms)
+                            If verbforms(y) = wordlower Then
                                 vzor = kodverbs.Values(y)
                             End If
                         Next
@@ -1805,10 +1805,10 @@ Module Module1
 
             ' Scans all of dicpodst once per word.
             For Each dict2 In dicpodst
-                Dim polovicadvatabuky() As String = Split(dict2, "/")
+                Dim parts() As String = Split(dict2, "/")
 
 
-                Dim w As String = polovicadvatabuky(0)
+                Dim w As String = parts(0)
 
                 'ak je zámeno, predložka alebo dopyt zozadu podstatné meno systém obmedzení
                 If finddruh = False Or finddruhpodmiene = True Or vzorifnouni.ContainsKey(wordi) Then
@@ -1859,7 +1859,7 @@ Module Module1
 
 
                         ElseIf Not zamenonotBoo = True AndAlso finddruh = False Then
-                            vzor = polovicadvatabuky(1)
+                            vzor = parts(1)
                             druh = podstmenadruh
                             finddruh = True
 
@@ -2673,12 +2673,12 @@ Module Module1
 
                     ' A token made only of commas becomes empty. Contains("") is True, so such a
                     ' token matches every row.
-                    Dim neviemprečorbehne As String = wordMeBefore.Replace(",", "")
+                    Dim wordMeBeforeWithoutComma As String = wordMeBefore.Replace(",", "")
 
                     For jx As Integer = 0 To oppositewords.GetUpperBound(0)
                         ' Reads as: the earlier word matches column 0, and the words from here on
                         ' hold either column 1, or both column 0 and "not".
-                        If oppositewords(jx, 0).Contains(neviemprečorbehne) AndAlso (wordsAfterMe.Contains(oppositewords(jx, 1)) Or wordsAfterMe.Contains(oppositewords(jx, 0)) And wordsAfterMe.Contains("not")) Then
+                        If oppositewords(jx, 0).Contains(wordMeBeforeWithoutComma) AndAlso (wordsAfterMe.Contains(oppositewords(jx, 1)) Or wordsAfterMe.Contains(oppositewords(jx, 0)) And wordsAfterMe.Contains("not")) Then
                             fail = False
                             vzor = "comparative"
 
