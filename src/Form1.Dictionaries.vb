@@ -7,7 +7,7 @@ Partial Public Class Form1
         lvd.Columns.Clear()
         l = My.Settings.lang
         ' Dropping the LF of CR LF lines keeps it off the first field of every line.
-        verbs = My.Computer.FileSystem.ReadAllText(path & con, System.Text.Encoding.Default).Replace(vbLf, "").Split(vbCr)
+        verbs = My.Computer.FileSystem.ReadAllText(path & verbfile, System.Text.Encoding.Default).Replace(vbLf, "").Split(vbCr)
         Dim tda As Single
         Dim uc As Integer = verbs.GetUpperBound(0)
         tda = 0.3
@@ -154,7 +154,7 @@ Partial Public Class Form1
         Try
             ' Lines are split on CR LF, and row 0 again gives column titles. Timer1 starts only if
             ' the whole file was read.
-            lines = Split(My.Computer.FileSystem.ReadAllText(path & com, System.Text.Encoding.Default), vbCrLf)
+            lines = Split(My.Computer.FileSystem.ReadAllText(path & citoslovciafile, System.Text.Encoding.Default), vbCrLf)
             Timer2.Start()
             For i = 0 To lines.GetUpperBound(0)
                 Form2.ListView2.Items.Add("")

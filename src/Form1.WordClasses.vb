@@ -178,8 +178,8 @@ Partial Public Class Form1
                             End If
                             ' This file is only appended to when it already exists; it is never
                             ' created here.
-                            If My.Computer.FileSystem.FileExists(path + com) Then
-                                My.Computer.FileSystem.WriteAllText(path + com, line + vbCrLf, True)
+                            If My.Computer.FileSystem.FileExists(path + citoslovciafile) Then
+                                My.Computer.FileSystem.WriteAllText(path + citoslovciafile, line + vbCrLf, True)
                             End If
                         Else
                             Form2.ListView5.Items.Add(line)

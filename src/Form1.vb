@@ -48,7 +48,7 @@ Partial Public Class Form1
     ''' Splitting on vbLf alone leaves a trailing vbCr on each entry of a CRLF file, and a final
     ''' newline yields an empty last entry.
     ''' </summary>
-    Public Shared dic() As String = My.Computer.FileSystem.ReadAllText(path & com1, System.Text.Encoding.UTF8).Split(vbLf)
+    Public Shared dic() As String = My.Computer.FileSystem.ReadAllText(path & dicfile, System.Text.Encoding.UTF8).Split(vbLf)
 
     Dim CurrentPage As Integer
     Dim richfocusint As Integer = 1

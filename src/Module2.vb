@@ -137,12 +137,13 @@ Module Module2
     Public dicverbsalsonounpath As String = path & "/DIC/EN/verbsalsonouns.dic"
     Public dicmorelasspath As String = path & "/DIC/EN/mclass.dic"
     ''' <summary>
-    ''' com, com1 and con hold paths relative to path, unlike the dic*path fields, which already
-    ''' include it. The loads of com1 in the language subs prepend path themselves.
+    ''' citoslovciafile, dicfile and verbfile hold paths relative to path, unlike the dic*path
+    ''' fields, which already include it. The loads of dicfile in the language subs prepend path
+    ''' themselves.
     ''' </summary>
-    Public com As String = "/DIC/SK/citoslovcia.txt"
-    Public com1 As String = "/DIC/SK/sk_SK.dic"
-    Public con As String = "/DIC/SK/verb.txt"
+    Public citoslovciafile As String = "/DIC/SK/citoslovcia.txt"
+    Public dicfile As String = "/DIC/SK/sk_SK.dic"
+    Public verbfile As String = "/DIC/SK/verb.txt"
 
     Public spojkyačastice As New List(Of String)
 
@@ -265,8 +266,8 @@ Module Module2
         'moja verzie
 
         custdic = path & "/DIC/SK/customverbs.txt"
-        ' The Slovak dictionary path is written out here because com1 is reassigned only further
-        ' down. Using com1 on this line would read the creation time of the previous language's
+        ' The Slovak dictionary path is written out here because dicfile is reassigned only further
+        ' down. Using dicfile on this line would read the creation time of the previous language's
         ' file.
         Form1.dsakSKDIC = My.Computer.FileSystem.GetFileInfo(path & "/DIC/SK/sk_SK.dic").CreationTime
         dicpodstpath = path & "/DIC/SK/sk_po.dic"
@@ -279,11 +280,11 @@ Module Module2
         dicprpodstmenápath = path & "/DIC/SK/pr_pom.txt"
 
 
-        con = "/DIC/SK/verb.txt"
-        com1 = "/DIC/SK/sk_SK.dic"
-        com = "/DIC/SK/citoslovcia.txt"
+        verbfile = "/DIC/SK/verb.txt"
+        dicfile = "/DIC/SK/sk_SK.dic"
+        citoslovciafile = "/DIC/SK/citoslovcia.txt"
         ' After another language, Form1.dic holds that language's words until it is read again.
-        Form1.dic = Split(My.Computer.FileSystem.ReadAllText(path & com1, System.Text.Encoding.UTF8), vbLf)
+        Form1.dic = Split(My.Computer.FileSystem.ReadAllText(path & dicfile, System.Text.Encoding.UTF8), vbLf)
 
         Try
 
@@ -533,18 +534,18 @@ Module Module2
 
         '''''''eng dic
         'moja verzie
-        con = "/DIC/EN/verb.txt"
-        com1 = "/DIC/EN/en_GB-large.dic"
+        verbfile = "/DIC/EN/verb.txt"
+        dicfile = "/DIC/EN/en_GB-large.dic"
         custdic = path & "/DIC/EN/customverbsen.txt"
 
 
-        com = "/DIC/EN/interjections.txt"
+        citoslovciafile = "/DIC/EN/interjections.txt"
 
         dicprpodstmenápath = path & "/DIC/EN/pr_pom.txt"
         ' If this read throws, english() stops here. The paths assigned above are already English,
         ' and all word lists and texts below still belong to the previous language. Splitting on
         ' LF leaves a trailing CR on each entry when the file uses CR LF.
-        Form1.dic = Split(My.Computer.FileSystem.ReadAllText(path & com1, System.Text.Encoding.GetEncoding(28592)), vbLf)
+        Form1.dic = Split(My.Computer.FileSystem.ReadAllText(path & dicfile, System.Text.Encoding.GetEncoding(28592)), vbLf)
 
         ' Assigned only here. It stays Nothing until english() first runs and keeps the English
         ' pairs after a switch away. There are 37 rows, each pairing the word in column 0 with the
@@ -785,7 +786,7 @@ Module Module2
         ' Czech infinitives in the lists below end in this letter, e.g. být, chtít, jít.
         neurčitokend = "t"
 
-        con = "/DIC/CZ/verb.txt"
+        verbfile = "/DIC/CZ/verb.txt"
         dicpodstpath = path & "/DIC/CZ/cz_po.dic"
         dicpridpath = path & "/DIC/CZ/cz_pr.dic"
         dicverbpath = path & "/DIC/CZ/cz_ve.dic"
@@ -798,18 +799,18 @@ Module Module2
         ''''''''czech dic''''''
         'moja verzie
 
-        com1 = "/DIC/CZ/cs_CZ.dic"
+        dicfile = "/DIC/CZ/cs_CZ.dic"
         dicprpodstmenápath = path & "/DIC/CZ/pr_pom.txt"
-        ' com1 must already hold the Czech path at this point. It is read here and in the load
+        ' dicfile must already hold the Czech path at this point. It is read here and in the load
         ' below, and moving its assignment lower would point both at the previous language's file.
-        Form1.dsakSKDIC = My.Computer.FileSystem.GetFileInfo(path & com1).CreationTime
-        com = "/DIC/CZ/citoslovce.txt"
+        Form1.dsakSKDIC = My.Computer.FileSystem.GetFileInfo(path & dicfile).CreationTime
+        citoslovciafile = "/DIC/CZ/citoslovce.txt"
 
         ' This uses the same single-byte code page 28592 as the English and Italian loads, not the
         ' UTF-8 used for the .aff files. A missing or unreadable file throws out of the sub.
         ' Everything assigned above this line then stays switched, while everything below keeps
         ' the old language.
-        Form1.dic = Split(My.Computer.FileSystem.ReadAllText(path & com1, System.Text.Encoding.GetEncoding(28592)), vbLf)
+        Form1.dic = Split(My.Computer.FileSystem.ReadAllText(path & dicfile, System.Text.Encoding.GetEncoding(28592)), vbLf)
         ' Split with vbCrLf treats the two characters as one delimiter, so this file needs CR LF
         ' line ends. With LF alone, the whole file comes back as a single element. This read is
         ' not inside a Try, so a missing file throws out of čeština().
@@ -1005,14 +1006,14 @@ Module Module2
         dicwtpath = path & "/DIC/IT/wordtwins.dic"
 
         '''tabulka dic
-        con = "/DIC/IT/verb.txt"
+        verbfile = "/DIC/IT/verb.txt"
 
-        com1 = "/DIC/IT/it_it-large.dic"
+        dicfile = "/DIC/IT/it_it-large.dic"
         custdic = path + "/DIC/IT/customverbsit.txt"
-        com = "/DIC/IT/interjections.txt"
+        citoslovciafile = "/DIC/IT/interjections.txt"
         ' As in english(), a failed read throws out of the sub. Paths assigned above stay Italian,
         ' and everything below keeps the previous language.
-        Form1.dic = Split(My.Computer.FileSystem.ReadAllText(path & com1, System.Text.Encoding.GetEncoding(28592)), vbLf)
+        Form1.dic = Split(My.Computer.FileSystem.ReadAllText(path & dicfile, System.Text.Encoding.GetEncoding(28592)), vbLf)
 
         spojkyakočiarky = New String() {"che", "perché"}
         exceptaiajanialeboči = New String() {""}
