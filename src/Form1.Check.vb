@@ -875,7 +875,7 @@ Partial Public Class Form1
                                     ' typslova and posindex so later position checks ignore
                                     ' it.
                                     If nextprednp.Contains(slovesodruh) And aktslovo.EndsWith("ing") Then
-                                        Dim gerindex As String = CStr(c)
+                                        Dim gerindex As Integer = c
                                         Dim gerexists As Boolean = posindex.Exists(Function(v) v < gerindex)
                                         Dim exceptionboolean As Boolean = False
 
@@ -1103,8 +1103,7 @@ Partial Public Class Form1
                                                                 typslova(c - 1) = predslovo & vbTab & podstmenadruh & vbTab & "prívlastky"
                                                             End If
 
-                                                            Dim midstg As String = podstpridcorecset & vbTab & candidateword & vbTab & addcompsub
-                                                            podstprídarray.Add(midstg)
+                                                            podstprídarray.Add(podstpridcorecset & vbTab & candidateword & vbTab & addcompsub)
                                                         End If
 
                                                     Else
@@ -1153,7 +1152,7 @@ Partial Public Class Form1
 
                                         If vafter Then
                                             If vbefore And currentLV.Contains(zamenodruh) Then
-                                                If Not lvclass.Contains(CStr(0)) And Not lvclass.Contains(CStr(0)) Then
+                                                If Not lvclass.Contains("0") Then
                                                     If Not (spojkyakočiarky.Contains(predslovo) Or spojkysčiarkou.Contains(predslovo) Or exceptaiajanialeboči.Contains(predslovo) Or spojkyostatné.Contains(predslovo) Or spojkyniekekdysčiarkoupodradovacie.Contains(aktslovo)) Then
                                                         candidateword = candidateword.Replace(candidateword, ", " & candidateword)
                                                         newvetastr = newvetastr.Remove(newvetastr.Length - 1, 1)
@@ -1672,10 +1671,10 @@ Partial Public Class Form1
 
                     ' Each recorded position colours one character red, and RANKSUM collects
                     ' them across sentences.
-                    For Each rank As String In ciarkapozicie
+                    For Each rank As Integer In ciarkapozicie
                         RichTextBox2.Select(rank, 1)
                         RichTextBox2.SelectionColor = Color.Red
-                        RANKSUM.Add(CInt(rank))
+                        RANKSUM.Add(rank)
                     Next
 
                     ' Rebuilds the font map for the output text. Source characters are walked
@@ -1716,13 +1715,12 @@ Partial Public Class Form1
                     ' of entry, so Values(pp) is entry's value, which is always dlzkaoľh here.
                     If kniziet And newvetastr <> Nothing Then
 
-                        Dim myString = newvetastr
                         Dim pp As Integer = 0
 
                         For Each entry As Integer In vpreposition.Keys
                             If entry < newvetastr.Length Then
 
-                                If Not myString.Substring(entry).Contains(",") Then
+                                If Not newvetastr.Substring(entry).Contains(",") Then
 
                                     For Each a As Integer In vpreposition.Keys
                                         If a > entry Then

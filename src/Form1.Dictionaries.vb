@@ -13,7 +13,7 @@ Partial Public Class Form1
         tda = 0.3
         ' tda spreads 150 of bar progress over the verb lines, e.g. 301 lines give an upper bound
         ' of 300 and 0.5 per line.
-        If uc > 0 Then tda = CType(150 / uc, Single)
+        If uc > 0 Then tda = 150 / uc
         Dim percent As Single = 0
         Try
             For x = 0 To uc

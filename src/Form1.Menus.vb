@@ -66,41 +66,37 @@ Partial Public Class Form1
         richfocusint = 2
     End Sub
     Private Sub OdstrániťČiarkyToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OdstrániťČiarkyToolStripMenuItem.Click
-        Dim t12 As String = String.Empty
+        Dim withoutcommas As String = String.Empty
         ' The formatted text is copied into t3 before RichTextBox1 is rebuilt below.
         t3.Rtf = RichTextBox1.Rtf
-        Dim t10 As New Dictionary(Of Integer, Font)
-        Dim mySB As New StringBuilder
-        Dim t11 As Integer = 0
-        ' Only non-comma characters get an entry in t10, keyed 0, 1, 2… in the order they are
-        ' kept. So the keys match positions in t12, and t10(t13) below always exists.
-        ' t14 is the character's place in the box, commas included.
-        Dim t14 As Integer = -1
-        For Each t2 As String In RichTextBox1.Text
-            t14 = t14 + 1
-            If t2 <> "," Then
+        Dim fonts As New Dictionary(Of Integer, Font)
+        Dim kept As Integer = 0
+        ' Only non-comma characters get an entry in fonts, keyed 0, 1, 2… in the order they are
+        ' kept. So the keys match positions in withoutcommas, and fonts(position) below always
+        ' exists. boxindex is the character's place in the box, commas included.
+        Dim boxindex As Integer = -1
+        For Each znak As String In RichTextBox1.Text
+            boxindex = boxindex + 1
+            If znak <> "," Then
                 ' Each Select raises SelectionChanged, which runs zisteniefontu and updates the
                 ' font combos while this loop runs.
-                RichTextBox1.Select(t14, 1)
-                Dim myFont As Font = RichTextBox1.SelectionFont
-                t10.Add(t11, myFont)
-                t11 = t11 + 1
-                t12 = t12 + t2
+                RichTextBox1.Select(boxindex, 1)
+                fonts.Add(kept, RichTextBox1.SelectionFont)
+                kept = kept + 1
+                withoutcommas = withoutcommas + znak
 
 
             End If
         Next
         ' The box is emptied and refilled, then each character gets back the font recorded for it
-        ' in t10. (Mono drops the fonts of characters set between single appends.)
+        ' in fonts. (Mono drops the fonts of characters set between single appends.)
         RichTextBox1.ResetText()
-        RichTextBox1.Text = t12
-        Dim t13 As Integer = 0
-        For Each c As String In t12
-            mySB.Append(t13)
-            RichTextBox1.Select(t13, 1)
-            Dim myFont2 As Font = t10(t13)
-            RichTextBox1.SelectionFont = myFont2
-            t13 = t13 + 1
+        RichTextBox1.Text = withoutcommas
+        Dim position As Integer = 0
+        For Each c As String In withoutcommas
+            RichTextBox1.Select(position, 1)
+            RichTextBox1.SelectionFont = fonts(position)
+            position = position + 1
         Next
 
 
@@ -156,11 +152,11 @@ Partial Public Class Form1
             ' Below the screen width the box is divided by the last stored factor, so the 800-wide
             ' box above goes back to 400. The factors then return to 1, so a further resize keeps
             ' that size.
-            RichTextBox1.Width = (t1width * 1) / faktorw
-            RichTextBox1.Height = (t1height * 1) / faktorh
+            RichTextBox1.Width = t1width / faktorw
+            RichTextBox1.Height = t1height / faktorh
 
-            RichTextBox2.Width = (t1width * 1) / faktorw
-            RichTextBox2.Height = (t1height * 1) / faktorh
+            RichTextBox2.Width = t1width / faktorw
+            RichTextBox2.Height = t1height / faktorh
             faktorw = 1
             faktorh = 1
         End If
@@ -339,8 +335,8 @@ Partial Public Class Form1
     End Sub
 
     Sub zisteniefontu()
-        Dim mystr As Single
-        Dim mystr2 As String
+        Dim fontsize As Single
+        Dim fontname As String
         Dim poradie As Integer
         Dim i As Integer
         Try
@@ -349,59 +345,59 @@ Partial Public Class Form1
                 ' and every selection change in RichTextBox1.
                 If RichTextBox1.SelectionLength > 0 And Not RichTextBox1.SelectionFont Is Nothing Then
 
-                    mystr = CSng(RichTextBox1.SelectionFont.SizeInPoints)
-                    mystr2 = CStr(RichTextBox1.SelectionFont.Name.ToString)
+                    fontsize = RichTextBox1.SelectionFont.SizeInPoints
+                    fontname = RichTextBox1.SelectionFont.Name
 
-                    If Not RichTextBox1.SelectionFont.Equals(mystr2) Then
+                    If Not RichTextBox1.SelectionFont.Equals(fontname) Then
                         ' If the font name is not in the list, FindStringExact gives -1, which
                         ' clears the combo's selection.
-                        ToolStripComboBox1.SelectedIndex = ToolStripComboBox1.FindStringExact(mystr2)
-                        If ToolStripComboBox2.Items.Contains(CDbl(mystr)) Then
-                            ToolStripComboBox2.SelectedIndex = ToolStripComboBox2.FindStringExact(CStr(mystr))
+                        ToolStripComboBox1.SelectedIndex = ToolStripComboBox1.FindStringExact(fontname)
+                        If ToolStripComboBox2.Items.Contains(CDbl(fontsize)) Then
+                            ToolStripComboBox2.SelectedIndex = ToolStripComboBox2.FindStringExact(CStr(fontsize))
                         Else
                             poradie = ToolStripComboBox2.Items.Count
                             For i = 0 To ToolStripComboBox2.Items.Count - 1
-                                If CDbl(ToolStripComboBox2.Items(i)) > mystr Then
+                                If CDbl(ToolStripComboBox2.Items(i)) > fontsize Then
 
                                     poradie = i
                                     Exit For
 
                                 End If
                             Next
-                            ToolStripComboBox2.Items.Insert(poradie, CDbl(mystr))
+                            ToolStripComboBox2.Items.Insert(poradie, CDbl(fontsize))
 
                         End If
-                    ElseIf RichTextBox1.SelectionFont.Equals(mystr2) Then
-                        ToolStripComboBox2.SelectedIndex = ToolStripComboBox2.FindStringExact(CStr(mystr))
+                    ElseIf RichTextBox1.SelectionFont.Equals(fontname) Then
+                        ToolStripComboBox2.SelectedIndex = ToolStripComboBox2.FindStringExact(CStr(fontsize))
 
                     End If
 
                 End If
             ElseIf richfocusint = 2 Then
                 If RichTextBox2.SelectionLength > 0 Then
-                    mystr = CSng(RichTextBox2.SelectionFont.SizeInPoints)
-                    mystr2 = CStr(RichTextBox2.SelectionFont.Name.ToString)
+                    fontsize = RichTextBox2.SelectionFont.SizeInPoints
+                    fontname = RichTextBox2.SelectionFont.Name
 
-                    If Not RichTextBox2.SelectionFont.Equals(mystr2) Then
-                        ToolStripComboBox1.SelectedIndex = ToolStripComboBox1.FindStringExact(mystr2)
-                        If ToolStripComboBox2.Items.Contains(CDbl(mystr)) Then
-                            ToolStripComboBox2.SelectedIndex = ToolStripComboBox2.FindStringExact(CStr(mystr))
+                    If Not RichTextBox2.SelectionFont.Equals(fontname) Then
+                        ToolStripComboBox1.SelectedIndex = ToolStripComboBox1.FindStringExact(fontname)
+                        If ToolStripComboBox2.Items.Contains(CDbl(fontsize)) Then
+                            ToolStripComboBox2.SelectedIndex = ToolStripComboBox2.FindStringExact(CStr(fontsize))
                         Else
                             poradie = ToolStripComboBox2.Items.Count
                             For i = 0 To ToolStripComboBox2.Items.Count - 1
-                                If CDbl(ToolStripComboBox2.Items(i)) > mystr Then
+                                If CDbl(ToolStripComboBox2.Items(i)) > fontsize Then
 
                                     poradie = i
                                     Exit For
 
                                 End If
                             Next
-                            ToolStripComboBox2.Items.Insert(poradie, CDbl(mystr))
+                            ToolStripComboBox2.Items.Insert(poradie, CDbl(fontsize))
 
 
                         End If
-                    ElseIf RichTextBox2.SelectionFont.Equals(mystr2) Then
-                        ToolStripComboBox2.SelectedIndex = ToolStripComboBox2.FindStringExact(CStr(mystr))
+                    ElseIf RichTextBox2.SelectionFont.Equals(fontname) Then
+                        ToolStripComboBox2.SelectedIndex = ToolStripComboBox2.FindStringExact(CStr(fontsize))
                     End If
                 End If
             End If
@@ -414,11 +410,11 @@ Partial Public Class Form1
     Sub loadfont()
 
         Dim installedFonts As System.Drawing.Text.InstalledFontCollection
-        Dim fingleFontFamily As FontFamily
+        Dim family As FontFamily
         installedFonts = New System.Drawing.Text.InstalledFontCollection()
-        For Each fingleFontFamily In installedFonts.Families
+        For Each family In installedFonts.Families
 
-            ToolStripComboBox1.Items.Add(fingleFontFamily.Name)
+            ToolStripComboBox1.Items.Add(family.Name)
         Next
         Try
             ToolStripComboBox1.SelectedIndex = ToolStripComboBox1.FindStringExact("Arial")
@@ -447,7 +443,6 @@ Partial Public Class Form1
             ' stops the loop, and the Catch keeps the button from failing.
             For Each rank In RANKSUM
                 RichTextBox2.Select(rank, 1)
-                Dim myfont As Font = RichTextBox2.SelectionFont
                 If RichTextBox2.SelectionFont IsNot Nothing Then
                     RichTextBox2.SelectionColor = Color.Black
                 End If
@@ -463,9 +458,9 @@ Partial Public Class Form1
     Private Sub HomeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HomeToolStripMenuItem.Click
         ' Language 3 opens the first help page, and languages 1 and 2 open the second.
         If l > 2 Then
-            System.Diagnostics.Process.Start(New String("https://help.example/comma"))
+            System.Diagnostics.Process.Start("https://help.example/comma")
         Else
-            System.Diagnostics.Process.Start(New String("https://help.example/ciarka"))
+            System.Diagnostics.Process.Start("https://help.example/ciarka")
         End If
 
     End Sub
@@ -475,28 +470,28 @@ Partial Public Class Form1
         If My.Computer.FileSystem.FileExists(dicwtpath) Then
             ' The existing dictionary is split on CRLF. If dicwtpath does not exist, nothing is
             ' asked for or written.
-            Dim mystr1 = Split(My.Computer.FileSystem.ReadAllText(dicwtpath), vbCrLf)
-            Dim liststrb1 As New StringBuilder
+            Dim existinglines = Split(My.Computer.FileSystem.ReadAllText(dicwtpath), vbCrLf)
+            Dim newlines As New StringBuilder
             If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
                 Dim filename1 As String
                 filename1 = OpenFileDialog1.FileName
 
                 If My.Computer.FileSystem.FileExists(filename1) Then
-                    For Each stl1 In Split(My.Computer.FileSystem.ReadAllText(filename1), vbCrLf)
+                    For Each line In Split(My.Computer.FileSystem.ReadAllText(filename1), vbCrLf)
                         ' Only lines not already in the dictionary file are kept. A line repeated
                         ' inside the chosen file is kept each time, since only the existing file
                         ' is checked.
-                        If Not mystr1.Contains(stl1) Then
-                            liststrb1.Append(stl1 & vbCrLf)
+                        If Not existinglines.Contains(line) Then
+                            newlines.Append(line & vbCrLf)
                             ' uloz writes the English list over the file at the next switch or close.
-                            If l = 3 Then podstprídarray.Add(stl1)
+                            If l = 3 Then podstprídarray.Add(line)
                         End If
                     Next
                 End If
             End If
-            If liststrb1.Length > 0 Then
+            If newlines.Length > 0 Then
                 ' The third argument True appends to the file rather than replacing it.
-                My.Computer.FileSystem.WriteAllText(dicwtpath, liststrb1.ToString, True)
+                My.Computer.FileSystem.WriteAllText(dicwtpath, newlines.ToString, True)
             End If
         End If
     End Sub
@@ -531,12 +526,11 @@ Partial Public Class Form1
 
             For Each filex As String In CType(e.Data.GetData(DataFormats.FileDrop), String())
 
-                Dim filexstr = My.Computer.FileSystem.GetName(filex).Split(".")
                 ' Dropped folders fail File.Exists and are skipped. Each file is read in the
                 ' system default ANSI code page and added after the existing text.
                 If IO.File.Exists(filex) Then
 
-                    RichTextBox1.AppendText(IO.File.ReadAllText((filex), System.Text.Encoding.Default))
+                    RichTextBox1.AppendText(IO.File.ReadAllText(filex, System.Text.Encoding.Default))
 
                 End If
             Next

@@ -565,7 +565,7 @@ Partial Public Class Form1
     End Sub
     Public Sub remove(ByVal wordlower As String, ByVal wordlength As Integer, ByRef wordrel1 As String, ByRef wordrep2 As String, ByVal removelength As String)
         ' Half the length, rounded to even: 7 gives 4, 5 gives 2, 8 gives 4.
-        Dim ciselo As Double = Math.Round(CDbl(wordlength) / 2, MidpointRounding.ToEven)
+        Dim ciselo As Double = Math.Round(wordlength / 2, MidpointRounding.ToEven)
         ' The half is only used if at least 3 characters remain. Otherwise the caller's
         ' removelength stays, e.g. length 4 keeps the value passed in.
         If wordlength - ciselo >= 3 Then

@@ -145,11 +145,10 @@ Public Class Form2
 
 
         Try
-            Dim x As New ListViewItemComparer(e.Column)
             ' Assigning a sorter makes the ListView sort at once. A second click on the same
             ' column sorts the same way again rather than reversing it. Any exception is caught
             ' and discarded.
-            ListView1.ListViewItemSorter = x
+            ListView1.ListViewItemSorter = New ListViewItemComparer(e.Column)
         Catch ex As Exception
         End Try
     End Sub
@@ -157,8 +156,7 @@ Public Class Form2
 
 
         Try
-            Dim x As New ListViewItemComparer(e.Column)
-            ListView2.ListViewItemSorter = x
+            ListView2.ListViewItemSorter = New ListViewItemComparer(e.Column)
         Catch ex As Exception
         End Try
     End Sub
@@ -166,8 +164,7 @@ Public Class Form2
 
 
         Try
-            Dim x As New ListViewItemComparer(e.Column)
-            ListView3.ListViewItemSorter = x
+            ListView3.ListViewItemSorter = New ListViewItemComparer(e.Column)
         Catch ex As Exception
         End Try
     End Sub
@@ -175,8 +172,7 @@ Public Class Form2
 
 
         Try
-            Dim x As New ListViewItemComparer(e.Column)
-            ListView4.ListViewItemSorter = x
+            ListView4.ListViewItemSorter = New ListViewItemComparer(e.Column)
         Catch ex As Exception
         End Try
     End Sub
@@ -184,8 +180,7 @@ Public Class Form2
 
 
         Try
-            Dim x As New ListViewItemComparer(e.Column)
-            ListView5.ListViewItemSorter = x
+            ListView5.ListViewItemSorter = New ListViewItemComparer(e.Column)
         Catch ex As Exception
         End Try
     End Sub
@@ -198,9 +193,9 @@ Public Class Form2
         Else
             ' Only controls placed directly on the selected tab page are searched. The Object
             ' variable makes the Items and EnsureVisible calls late-bound.
-            For Each off As Object In TabControl1.TabPages(TabControl1.SelectedIndex).Controls ' for every control on the selected tab page
-                If TypeOf off Is ListView Then
-                    For Each s As ListViewItem In off.items ' for each listview item
+            For Each pagecontrol As Object In TabControl1.TabPages(TabControl1.SelectedIndex).Controls ' for every control on the selected tab page
+                If TypeOf pagecontrol Is ListView Then
+                    For Each s As ListViewItem In pagecontrol.items ' for each listview item
                         For Each litemSubItems In s.SubItems
                             ' Contains is case-sensitive, so "Dom" does not match "dom".
                             If litemSubItems.Text.Contains(TextBox1.Text) Then
@@ -210,7 +205,7 @@ Public Class Form2
                                 litemSubItems.BackColor = Color.LightGreen
                                 ' Each match is scrolled into view in turn, so the last match ends
                                 ' up visible.
-                                off.EnsureVisible(s.Index)
+                                pagecontrol.EnsureVisible(s.Index)
                             Else
                                 litemSubItems.BackColor = Color.White
                             End If

@@ -682,8 +682,7 @@ Module Module1
                                         .Columns.Add("").AutoResize(ColumnHeaderAutoResizeStyle.ColumnContent)
                                         firstrowinserted = True
 
-                                        Dim space As Integer = s_pocet.Length
-                                        summarylength = space
+                                        summarylength = s_pocet.Length
 
                                     End If
                                 ElseIf classshow = 1 Then
