@@ -77,7 +77,7 @@ Partial Public Class Form1
                             Try
                                 ' kontrola2apostr is True when the quote is followed directly
                                 ' by something other than a space. It is passed to the
-                                ' sentence-spacing step at 1394.
+                                ' sentence-spacing step, vkladá_hýbajúcu_medzeru_medzi_vety.
                                 If sentence(i + 2) <> " " Then
                                     kontrola2apostr = True
                                 Else
@@ -104,7 +104,7 @@ Partial Public Class Form1
                             End If
 
                             ' A line-break terminator sets novyodsek, and novyodsekreset False
-                            ' keeps it set after this call. It is cleared at 1396 only after a
+                            ' keeps it set after this call. It is cleared near the end only after a
                             ' sentence ending in another terminator has been spaced.
                             If znak = vbCrLf Or znak = vbCr Or znak = vbLf Then
                                 novyodsek = True
@@ -147,8 +147,8 @@ Partial Public Class Form1
 
                 Dim jedslov As New List(Of String)
                 ' A fragment of at most three characters containing a quote is not analysed.
-                ' When uvaddendclause is set it is handled at 1476, where the quote is removed
-                ' and the rest appended as is.
+                ' When uvaddendclause is set it is handled in the last branch, where the quote is
+                ' removed and the rest appended as is.
                 Dim citoslov As Boolean = checkhyphen.Length <= 3 And (checkhyphen.Contains(uvhore1) Or checkhyphen.Contains(uvhore2))
 
                 If checkhyphen <> String.Empty And Not citoslov Then
@@ -157,7 +157,7 @@ Partial Public Class Form1
                     Dim predslovo As String
 
                     ' povodneciarky counts the commas already in the sentence and feeds the
-                    ' estimate at 1332.
+                    ' estimate of missing commas after the second pass.
                     Dim povodneciarky As Integer = (From t In checkhyphen Where t = "," Select t).Count
                     ' Cuts checkhyphen at the last occurrence of the terminator so the final
                     ' word splits without it. Example: "Ide domov." gives "Ide domov". If
@@ -596,15 +596,15 @@ Partial Public Class Form1
                     Next
 
                     ' alterverb is the paslova count after the first pass only. Additions made
-                    ' in the second pass don't change the estimate at 1332.
+                    ' in the second pass don't change the estimate of missing commas.
                     Dim alterverb = paslova.Count
                     Dim defviety As String = Nothing
                     Dim altersuperskupinka As List(Of List(Of String)) = New List(Of List(Of String))
                     Dim sklght As Integer = 0
 
                     ' Keeps the spojkakombočiarkalist pairs whose two members both occur in
-                    ' the sentence. At 1043 an h(0) word counts as the opening, and a later
-                    ' h(1) word may take a comma.
+                    ' the sentence. In the second pass an h(0) word counts as the opening, and a
+                    ' later h(1) word may take a comma.
                     altersuperskupinka = (From h As List(Of String) In spojkakombočiarkalist Where slovamale.Contains(h(0)) And slovamale.Contains(h(1)) Select h.ToList).ToList
                     sklght = altersuperskupinka.Count
 
@@ -931,7 +931,7 @@ Partial Public Class Form1
                             ' nextpprednppc is True when this word and the previous one carry
                             ' the same non-empty tag that isn't spojkydruh, zamenodruh or
                             ' časticadruh. It is the precondition for the comma between like
-                            ' words at 813.
+                            ' words below.
                             If nextprednp = currentLV And nextprednp <> String.Empty And currentLV <> String.Empty And nextprednp <> spojkydruh And currentLV <> spojkydruh And nextprednp <> zamenodruh And currentLV <> zamenodruh AndAlso currentLV <> časticadruh And nextprednp <> časticadruh And (currentLV <> spojkydruh And nextprednp <> časticadruh) And (currentLV <> časticadruh And nextprednp <> spojkydruh) Then
 
                                 If nextprednp = predložkadruh And l = 3 Then
@@ -948,7 +948,7 @@ Partial Public Class Form1
 
                             ' After an auxiliary or modal word, the comma between like words
                             ' is blocked. msgonedealloweverbflag then stays set on later words
-                            ' until a slovesodruh word clears it at 981.
+                            ' until a slovesodruh word clears it.
                             If pomocnéverbs.Contains(predslovo) Or modálneverbs.Contains(predslovo) Or currentLV.Equals(modálnedruh) Or currentLV.Equals(pomocnédruh) Then
                                 possiblegerund = True
                                 msgonedealloweverbflag = True
@@ -1055,8 +1055,8 @@ Partial Public Class Form1
                                                 ElseIf l > 2 Or currentLV.Contains(namelng) Then
 
                                                     ' With msgbox_rovnaké_slovnédruhy_boo set, the user
-                                                    ' decides by Yes or No, and the answer is stored at
-                                                    ' 898 for later sentences.
+                                                    ' decides by Yes or No, and the answer is stored in
+                                                    ' podstprídarray for later sentences.
                                                     If msgbox_rovnaké_slovnédruhy_boo Then
                                                         If MsgBox(Ar & predslovo.Replace(",", "") & An & candidateword & Nis & vbCrLf & iffy, MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                                                             candidateword = candidateword.Replace(candidateword, ", " & candidateword)
@@ -1321,7 +1321,7 @@ Partial Public Class Form1
 
                                                 ' With no earlier posindex word, FindLastIndex gives
                                                 ' -1. The exception leaves both strings empty, so
-                                                ' the negation test at 1130 fails.
+                                                ' the negation test below fails.
                                                 Try
                                                     beforestr = slova(posindex(indexofwordbefore))
                                                     afterstr = slova(posindex(indexofwordbefore) + 1)
@@ -1335,7 +1335,7 @@ Partial Public Class Form1
                                                             candidateword = ", " & candidateword
                                                             ' Here newvetastr still ends with its space, so the
                                                             ' comma position is length - 1 and the space is
-                                                            ' trimmed afterwards at 1154. Example: newvetastr of
+                                                            ' trimmed afterwards. Example: newvetastr of
                                                             ' 5 characters including the space gives dlzkaoľh +
                                                             ' 4.
                                                             ciarkapozicie.Add(dlzkaoľh + newvetastr.Length - 1)
@@ -1497,7 +1497,7 @@ Partial Public Class Form1
                         End If
 
                         ' Words tagged slovesodruh go into posindex and vpreposition; the
-                        ' latter drives the green highlighting at 1444.
+                        ' latter drives the green highlighting after a shortfall.
                         If nextprednp = slovesodruh Then
                             If Not posindex.Contains(c) Then
                                 posindex.Add(c)
@@ -1536,8 +1536,8 @@ Partial Public Class Form1
                         Try
                             ' A combined tag longer than 10 characters keeps only the part
                             ' before "/", and the rest goes to vzor. The stored entry is
-                            ' removed so 1317 stores the simplified tag. A value without "/"
-                            ' splits into one part, and the catch leaves it as it was.
+                            ' removed so the typslova.Add below stores the simplified tag. A value
+                            ' without "/" splits into one part, and the catch leaves it as it was.
                             If nextprednp.Contains("/") And nextprednp.Length > 10 Then
 
                                 Dim NPsplits() As String = nextprednp.Split("/"c)
