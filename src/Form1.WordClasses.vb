@@ -17,7 +17,6 @@ Partial Public Class Form1
         Form2.ListView3.Columns.Add(podstmenadruh).Width = 200
         Form2.ListView4.Columns.Add(prídmenadruh).Width = 200
         Form2.ListView5.Columns.Add(ostatnédruh).Width = 200
-        Dim pr As New List(Of String)
         Dim rr As New List(Of String)
         ' Everything below runs only when go or gocust is False. slovesa and citoslovcia are not
         ' cleared here, so their adds are guarded by Contains to keep repeated runs free of

@@ -1339,7 +1339,6 @@ Module Module1
     Sub removebackslash(wordflag As String, ByRef word As String, ByRef flag As String)
 
         If wordflag.Contains("/") Then
-            Dim backslash As Integer = wordflag.IndexOf("/")
             Dim wordflagArray As String() = Split(wordflag, "/")
             flag = wordflagArray(1)
             word = wordflagArray(0)
